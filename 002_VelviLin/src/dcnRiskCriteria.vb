@@ -1,0 +1,6 @@
+Imports ADODB
+''' <summary>
+''' Declares no members, so instances carry no data or behavior.
+''' </summary>
+Public Class dcnRiskCriteria
+End Class

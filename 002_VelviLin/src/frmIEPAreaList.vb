@@ -1,0 +1,66 @@
+Public Class frmIEPAreaList
+
+    Private mSystemConfiguration As cSystemConfiguration
+
+    Public Sub New(ByVal systemConfiguration As cSystemConfiguration)
+
+        ' This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+        mSystemConfiguration = systemConfiguration
+
+    End Sub
+
+    Private Sub frmIEPAreaList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        ' Without read rights the table is never filled and the grid stays empty.
+        If mSystemConfiguration.SystemUser(cSecurityFeature.Feature.IEPArea, cSystemUser.Rights.Read) = False Then
+            Exit Sub
+        End If
+
+        Dim connectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & mSystemConfiguration.DataFileName & ";Jet OLEDB:Database Password=" & mSystemConfiguration.DSNPassword & ";"
+        Dim connection As New OleDb.OleDbConnection(connectionString)
+
+        Me.IEPAreaTableAdapter.Connection = connection
+        Me.IEPAreaTableAdapter.Fill(Me.BitwiseSMSDataSet.IEPArea)
+
+        ' Only users with write rights can edit.
+        DataGridView.ReadOnly = Not mSystemConfiguration.SystemUser(cSecurityFeature.Feature.IEPArea, cSystemUser.Rights.Write)
+
+    End Sub
+
+    Private Sub frmIEPAreaList_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+
+        Try
+            ' Closing saves any pending changes again; errors are only shown and do not stop the
+            ' close.
+            Me.IEPAreaTableAdapter.Update(Me.BitwiseSMSDataSet)
+            Me.IEPAreaTableAdapter.Connection.Close()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+
+    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
+
+        ' Commits the row still being edited to the table so Update writes it too.
+        Me.IEPAreaBindingSource.EndEdit()
+        Me.IEPAreaTableAdapter.Update(Me.BitwiseSMSDataSet.IEPArea)
+
+        Me.Cursor = Cursors.WaitCursor
+        ' Keeps messages pumping for about one second before other screens are told of the change.
+        Dim waitUntil As DateTime = Now.AddSeconds(1)
+        Do While waitUntil > Now
+            Application.DoEvents()
+        Loop
+
+        IEPAreaChangeEvent(mSystemConfiguration)
+        Me.Cursor = Cursors.Default
+        Me.Close()
+
+    End Sub
+
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmIEPAuditProperties
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtResolutionByEMail As System.Windows.Forms.TextBox
+    Friend WithEvents txtResolutionByTitle As System.Windows.Forms.TextBox
+    Friend WithEvents txtResolutionByName As System.Windows.Forms.TextBox
+    Friend WithEvents SeverityGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents LikelihoodGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents RareLikelihoodRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents HighLikelihoodRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents MediumLikelihoodRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents VeryRareLikelihoodRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents LowLikelihoodRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents CategoryD_RadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents CategoryC_RadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents CategoryB_RadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents CategoryA_RadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents rtfResolution As System.Windows.Forms.RichTextBox
+    Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents rtfTrainingRequired As System.Windows.Forms.RichTextBox
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents TrainingByEMailTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TrainingByPhoneNumberTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TrainingByTitleTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TrainingByNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ResolutionTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox12 As System.Windows.Forms.GroupBox
+    Friend WithEvents rtfClosedBy As System.Windows.Forms.RichTextBox
+    Friend WithEvents dtpClosed As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents dtpMeetingDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents TrainingRequiredForTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents dtpTrainingCompleted As System.Windows.Forms.DateTimePicker
+    Friend WithEvents FallCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents SummerCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents SpringCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents WinterCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents NightCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents DayCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox14 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents ProcedureRevisedByTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox15 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+End Class

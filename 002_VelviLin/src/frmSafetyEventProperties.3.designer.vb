@@ -1,0 +1,4 @@
+Partial Class frmSafetyEventProperties
+    Inherits System.Windows.Forms.Form
+
+End Class
