@@ -76,7 +76,7 @@ Public Class cSystemUser
             Select Case SecurityFeature
                 Case cSecurityFeature.Feature.Configuration
                     Return CBool((Me.FeatureSecurity(UserID, SEC_FTR_Configuration) And level) = level)
-                Case cSecurityFeature.Feature.UserMgmt
+                Case cSecurityFeature.Feature.UserManagement
                     Return CBool((Me.FeatureSecurity(UserID, SEC_FTR_UserMgmt) And level) = level)
                 Case cSecurityFeature.Feature.FlightRiskConfiguration
                     Return CBool((Me.FeatureSecurity(UserID, SEC_FTR_FlightRiskConfiguration) And level) = level)
@@ -123,6 +123,27 @@ Public Class cSystemUser
 
         End Get
     End Property
+
+    ''' <summary>
+    ''' Names under which callers ask the same question as Privilege.
+    ''' </summary>
+    Public Function Allow(ByVal SecurityFeature As cSecurityFeature.Feature, ByVal level As Rights) As Boolean
+        Return Privilege(SecurityFeature, level)
+    End Function
+    Public Function Granted(ByVal SecurityFeature As cSecurityFeature.Feature, ByVal level As Rights) As Boolean
+        Return Privilege(SecurityFeature, level)
+    End Function
+    Public Function Item(ByVal SecurityFeature As cSecurityFeature.Feature, ByVal level As Rights) As Boolean
+        Return Privilege(SecurityFeature, level)
+    End Function
+
+    ''' <summary>
+    ''' The SECURITY_MODE values that ask for a password or a domain account.
+    ''' </summary>
+    Public Enum SecurityType
+        Password = 1
+        Domain = 2
+    End Enum
 
 #End Region
 
