@@ -81,6 +81,7 @@ Module modMain
             Dim frm As New VelviLin.frmSMSMain(mSystemConfiguration)
             frm.Show()
             frm.Focus()
+            Application.Run(frm)
          End If
       Catch ex As Exception
          ' Exceptions thrown by the retry opens inside the inner Catch also end up here. A newly

@@ -70,6 +70,15 @@ Public Class cIEPAudit
             Return mIEPArea
         End Get
     End Property
+    ' The audit form and the audit report ask for the area under these names.
+    Public ReadOnly Property Category(Optional ByVal AutoLoadFromDb As Boolean = True) As cIEPArea
+        Get
+            Return IEPArea(AutoLoadFromDb)
+        End Get
+    End Property
+    Public Function GetMisc(Optional ByVal AutoLoadFromDb As Boolean = True) As cIEPArea
+        Return IEPArea(AutoLoadFromDb)
+    End Function
     Public Overloads Property IEPAreaID As Long
         Get
             Return MyBase.IEPAreaID

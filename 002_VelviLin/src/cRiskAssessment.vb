@@ -35,6 +35,15 @@ Partial Public Class cRiskAssessment
 #Region " Class Level Methods and Functions "
 
     ''' <summary>
+    ''' A new assessment on the configuration's connection; saves stamp it with the configuration's
+    ''' DatabaseID.
+    ''' </summary>
+    Public Sub New(ByRef systemConfiguration As cSystemConfiguration)
+        MyBase.New(systemConfiguration.DatabaseConnection)
+        mSystemConfiguration = systemConfiguration
+    End Sub
+
+    ''' <summary>
     ''' Try to read record using specified ID.  Override's base class 
     ''' to check if RiskArea has changed
     ''' </summary>
@@ -228,6 +237,14 @@ Partial Public Class cRiskAssessment
                 End If
             End If
             RiskArea = mRiskArea
+        End Get
+    End Property
+    ''' <summary>
+    ''' The area names the type of the assessment, e.g. "Flight" or "Maintenance".
+    ''' </summary>
+    Public ReadOnly Property RiskAssessmentType(Optional ByVal AutoLoadFromDb As Boolean = True) As cRiskArea
+        Get
+            Return RiskArea(AutoLoadFromDb)
         End Get
     End Property
     ''' <summary>

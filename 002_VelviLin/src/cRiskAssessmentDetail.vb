@@ -113,7 +113,7 @@ Public Class cRiskAssessmentDetail
     ''' <remarks>When seting this property, the RiskArea linked to this record is checked, if the RiskArea linked is not for the RiskAreaID of this Property
     ''' it is set to Nothing.  Upon reading the RiskAreaID the next time it will force a read of the correct RiskArea record based off the RiskAreaID.
     ''' </remarks>
-    Public Shadows Property RiskAreaID() As Long
+    Public Overloads Property RiskAreaID() As Long
         Get
             RiskAreaID = MyBase.RiskAreaID
         End Get
@@ -164,7 +164,7 @@ Public Class cRiskAssessmentDetail
     ''' <remarks>When seting this property, the RiskAssessment linked to this record is checked, if the RiskAssessment linked is not for the RiskAssessmentID of this Property
     ''' it is set to Nothing.  Upon reading the RiskAssessmentID the next time it will force a read of the correct RiskAssessment record based off the RiskAssessmentID.
     ''' </remarks>
-    Public Shadows Property RiskAssessmentID() As Long
+    Public Overloads Property RiskAssessmentID() As Long
         Get
             RiskAssessmentID = MyBase.RiskAssessmentID
         End Get
@@ -212,7 +212,7 @@ Public Class cRiskAssessmentDetail
     ''' <remarks>When seting this property, the RiskCriteria linked to this record is checked, if the RiskCriteria linked is not for the RiskCriteriaID of this Property
     ''' it is set to Nothing.  Upon reading the RiskCriteriaID the next time it will force a read of the correct RiskCriteria record based off the RiskCriteriaID.
     ''' </remarks>
-    Public Shadows Property RiskCriteriaID() As Long
+    Public Overloads Property RiskCriteriaID() As Long
         Get
             RiskCriteriaID = MyBase.RiskCriteriaID
         End Get

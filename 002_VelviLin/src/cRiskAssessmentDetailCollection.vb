@@ -70,7 +70,7 @@ Public Class cRiskAssessmentDetailCollection
     ''' An Integer argument selects the positional Item below. Pass a Long to search by
     ''' RiskAssessmentDetailID.
     ''' </summary>
-    Public ReadOnly Property Item(ByVal dbRiskAssessmentDetailID As Long) As cRiskAssessmentDetail
+    Default Public ReadOnly Property Item(ByVal dbRiskAssessmentDetailID As Long) As cRiskAssessmentDetail
         Get
             For Each obj As cRiskAssessmentDetail In List
                 If obj.RiskAssessmentDetailID = dbRiskAssessmentDetailID Then

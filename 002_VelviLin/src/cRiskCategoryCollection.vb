@@ -44,7 +44,7 @@ Public Class cRiskCategoryCollection
     ''' <summary>
     ''' An Integer argument selects the positional Item; pass a Long to search by ID.
     ''' </summary>
-    Public ReadOnly Property Item(ByVal dbRiskCategoryID As Long) As cRiskCategory
+    Default Public ReadOnly Property Item(ByVal dbRiskCategoryID As Long) As cRiskCategory
         Get
             For Each obj As cRiskCategory In List
                 If obj.RiskCategoryID = dbRiskCategoryID Then

@@ -37,7 +37,7 @@ Public Class cSSTWeb
     Public Function GetCurrentRelease(ByVal software As String) As VersionPacket
         SSTService = New TelroTroWebService.TelroTroWebService()
 
-        Dim vp As TelroTroWebService.VersionPacket
+        Dim vp As localhost.VersionPacket
 
         vp = SSTService.CurrentVersion(software)
 
@@ -85,7 +85,7 @@ Public Class cSSTWeb
 
         Try
 
-            Dim lic As TelroTroWebService.License
+            Dim lic As localhost.License
 
             lic = SSTService.RegisteredLicensee(mSystemConfiguration.LicenseID)
 
@@ -208,7 +208,7 @@ Public Class cSSTWeb
 
                 SSTService = New TelroTroWebService.TelroTroWebService
 
-                Dim lic As TelroTroWebService.License
+                Dim lic As localhost.License
 
                 lic = SSTService.ValidateLicense(macAddress, windowsVolSN, databaseID, software, softwareVersion, licenseeEncrypt, licenseID)
 

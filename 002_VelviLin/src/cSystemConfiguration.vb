@@ -223,7 +223,7 @@ Public Class cSystemConfiguration
           k = reg.OpenSubKey("Configuration")
           If IsNothing(k) Then
             'This registry key does not exist. It needs to be created.
-            DataFileName = DataFileNameDefault
+            Me.DataFileName = DataFileNameDefault
           Else
             'Nope, it exists.
             mDataFileName = k.GetValue("DataFile", DataFileNameDefault)

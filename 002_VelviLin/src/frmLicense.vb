@@ -296,4 +296,18 @@ Public Class frmLicense
         ' Register reads it.
         PhoneNumberTextBox.Text = FormatPhoneNumber(PhoneNumberTextBox.Text)
     End Sub
+
+    ''' <summary>
+    ''' Writes a ten-digit number as (555) 010-0100 and a seven-digit one as 010-0100; anything else
+    ''' is left as typed.
+    ''' </summary>
+    Private Function FormatPhoneNumber(ByVal number As String) As String
+        Dim digits As String = System.Text.RegularExpressions.Regex.Replace(number, "[^0-9]", "")
+        If digits.Length = 10 Then
+            Return "(" & digits.Substring(0, 3) & ") " & digits.Substring(3, 3) & "-" & digits.Substring(6)
+        ElseIf digits.Length = 7 Then
+            Return digits.Substring(0, 3) & "-" & digits.Substring(3)
+        End If
+        Return number
+    End Function
 End Class

@@ -114,7 +114,7 @@ Module modDateSupport
         If IsDate(Dte) Then
             ' Steps back to the 1st of the month and drops the time. Then adding one month and
             ' going back a day gives, for 15-Feb-2024, 29-Feb-2024.
-            Dte1 = Format(DateAdd("d", -(Day(Dte) - 1), Dte), "dd-MMM-yyyy")
+            Dte1 = Format(DateAdd("d", -(Microsoft.VisualBasic.Day(Dte) - 1), Dte), "dd-MMM-yyyy")
             LastDay = DateAdd("d", -1, DateAdd("m", 1, Dte1))
         End If
     End Function

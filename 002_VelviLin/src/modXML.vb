@@ -16,7 +16,7 @@ Module modXML
     Public Sub ExportRiskCriteria(ByRef systemConfiguration As cSystemConfiguration, ByRef riskArea As cRiskArea)
         'Get the database
 
-        Dim cnDatabaseConnection As New System.Data.OleDb.OleDbConnection
+        Dim cnDatabaseConnection As New OleDb.OleDbConnection
         Try
             ' Setting ConnectionString only parses it, so a malformed value is reported here
             ' before the dialog opens. The connection is never opened explicitly, because each
@@ -104,7 +104,7 @@ Module modXML
 
         Dim msg As String
         Dim ofdOpenFileDialog As OpenFileDialog
-        Dim cnDatabaseConnection As System.Data.OleDb.OleDbConnection
+        Dim cnDatabaseConnection As OleDb.OleDbConnection
         Dim RowCount As Int32
 
         Try
@@ -121,7 +121,7 @@ Module modXML
             ' lookup failure ends the import with a message box. Rows already saved stay saved.
             If ofdOpenFileDialog.ShowDialog = DialogResult.OK Then
 
-                cnDatabaseConnection = New System.Data.OleDb.OleDbConnection
+                cnDatabaseConnection = New OleDb.OleDbConnection
                 Dim fileName As String = ofdOpenFileDialog.FileName
 
                 Dim DataSet2 As New DataSet
@@ -287,7 +287,7 @@ Module modXML
 
         Dim msg As String
         Dim ofdOpenFileDialog As OpenFileDialog
-        Dim cnDatabaseConnection As System.Data.OleDb.OleDbConnection
+        Dim cnDatabaseConnection As OleDb.OleDbConnection
         Dim fileName As String
         Dim DataSet1 As DataSet
         Dim RowCount As Int32
@@ -310,7 +310,7 @@ Module modXML
 
             If ofdOpenFileDialog.ShowDialog = DialogResult.OK Then
 
-                cnDatabaseConnection = New System.Data.OleDb.OleDbConnection
+                cnDatabaseConnection = New OleDb.OleDbConnection
                 fileName = ofdOpenFileDialog.FileName
 
                 DataSet1 = New DataSet
@@ -590,7 +590,7 @@ Module modXML
     Public Sub ExportRiskAssessments(ByRef systemConfiguration As cSystemConfiguration, ByRef riskArea As cRiskArea)
         'Get the database
 
-        Dim cnDatabaseConnection As New System.Data.OleDb.OleDbConnection
+        Dim cnDatabaseConnection As New OleDb.OleDbConnection
         ' The connection is only configured here. Each Fill opens and closes it.
         Try
             cnDatabaseConnection.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
@@ -678,7 +678,7 @@ Module modXML
     ''' schema is written so that ReadFromIEPDataFile gets typed columns back.
     ''' </summary>
     Public Sub ExportIEPData(ByRef systemConfiguration As cSystemConfiguration)
-        Dim cnDatabaseConnection As New System.Data.OleDb.OleDbConnection
+        Dim cnDatabaseConnection As New OleDb.OleDbConnection
 
         'Get the database
         Try
@@ -803,11 +803,11 @@ Module modXML
     ''' so exceptions go to the caller.
     ''' </summary>
     Public Sub ReadFromIEPDataFile(ByVal fileName As String, ByVal systemConfiguration As cSystemConfiguration, Optional ByVal QuietMode As Boolean = False)
-        Dim cnDatabaseConnection As System.Data.OleDb.OleDbConnection
+        Dim cnDatabaseConnection As OleDb.OleDbConnection
         Dim DataSet2 As DataSet
         Dim RowCount As Int32
 
-        cnDatabaseConnection = New System.Data.OleDb.OleDbConnection
+        cnDatabaseConnection = New OleDb.OleDbConnection
         DataSet2 = New DataSet
 
         ' Expects the inline schema written by ExportIEPData.

@@ -373,9 +373,9 @@ Namespace TelroTroWebService
         ''' Takes the license id as a Long, while ValidateLicense takes it as a string.
         ''' </summary>
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/RegisteredLicensee", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
-        Public Function RegisteredLicensee(ByVal licenseID As Long) As License
+        Public Function RegisteredLicensee(ByVal licenseID As Long) As localhost.License
             Dim results() As Object = Me.Invoke("RegisteredLicensee", New Object() {licenseID})
-            Return CType(results(0),License)
+            Return CType(results(0),localhost.License)
         End Function
         
         Public Overloads Sub RegisteredLicenseeAsync(ByVal licenseID As Long)
@@ -437,9 +437,9 @@ Namespace TelroTroWebService
         ''' this order.
         ''' </summary>
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/ValidateLicense", RequestNamespace:="http://tempuri.org/", ResponseNamespace:="http://tempuri.org/", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
-        Public Function ValidateLicense(ByVal macAddress As String, ByVal windowsVolSN As String, ByVal databaseID As String, ByVal software As String, ByVal softwareVersion As String, ByVal licenseeEncrypt As String, ByVal licenseID As String) As License
+        Public Function ValidateLicense(ByVal macAddress As String, ByVal windowsVolSN As String, ByVal databaseID As String, ByVal software As String, ByVal softwareVersion As String, ByVal licenseeEncrypt As String, ByVal licenseID As String) As localhost.License
             Dim results() As Object = Me.Invoke("ValidateLicense", New Object() {macAddress, windowsVolSN, databaseID, software, softwareVersion, licenseeEncrypt, licenseID})
-            Return CType(results(0),License)
+            Return CType(results(0),localhost.License)
         End Function
         
         Public Overloads Sub ValidateLicenseAsync(ByVal macAddress As String, ByVal windowsVolSN As String, ByVal databaseID As String, ByVal software As String, ByVal softwareVersion As String, ByVal licenseeEncrypt As String, ByVal licenseID As String)
