@@ -1,0 +1,14 @@
+#!/usr/bin/env bash
+# Starts a program of the suite (default: SafetyTracking) with the stand-in server it talks to:
+# the licence and version service stand-in on 127.0.0.1:8642, started here unless it already runs.
+# Arguments after the program name go to the program (e.g. a data file).
+set -e
+top=$(cd "$(dirname "$0")/.." && pwd)
+program=${1:-SafetyTracking}
+shift || true
+if ! (exec 3<>/dev/tcp/127.0.0.1/8642) 2>/dev/null; then
+  mono "$top/stubs/LicenseService/bin/Debug/net48/LicenseService.exe" 8642 >/dev/null &
+  sleep 2
+fi
+export MONO_IOMAP=all
+exec mono "$top/001_SafetyTracking/src/bin/Debug/net48/$program.exe" "$@"
