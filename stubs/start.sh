@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# Starts a program of the suite (default: SafetyTracking) with the stand-in server it talks to:
+# Starts a program of the suite (SafetyTracking, the default, or another start project's name) with the stand-in server it talks to:
 # the licence and version service stand-in on 127.0.0.1:8642, started here unless it already runs.
 # Arguments after the program name go to the program (e.g. a data file).
 set -e
@@ -11,4 +11,4 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/8642) 2>/dev/null; then
   sleep 2
 fi
 export MONO_IOMAP=all
-exec mono "$top/001_SafetyTracking/src/bin/Debug/net48/$program.exe" "$@"
+exec mono "$(ls "$top"/*/src/bin/Debug/net48/"$program".exe | head -n 1)" "$@"

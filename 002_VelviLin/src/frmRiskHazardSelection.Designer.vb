@@ -38,7 +38,7 @@ Partial Class frmRiskHazardSelection
         Me.Scale1To5RadioButton.Location = New System.Drawing.Point(12, 12)
         Me.Scale1To5RadioButton.Name = "Scale1To5RadioButton"
         Me.Scale1To5RadioButton.Size = New System.Drawing.Size(196, 17)
-        Me.Scale1To5RadioButton.TabIndex = 0
+        Me.Scale1To5RadioButton.TabIndex = 2
         Me.Scale1To5RadioButton.TabStop = True
         Me.Scale1To5RadioButton.Text = "Risk scale 1 to 5 (severity A to D)"
         Me.Scale1To5RadioButton.UseVisualStyleBackColor = True
@@ -49,7 +49,7 @@ Partial Class frmRiskHazardSelection
         Me.Scale1To10RadioButton.Location = New System.Drawing.Point(424, 12)
         Me.Scale1To10RadioButton.Name = "Scale1To10RadioButton"
         Me.Scale1To10RadioButton.Size = New System.Drawing.Size(202, 17)
-        Me.Scale1To10RadioButton.TabIndex = 1
+        Me.Scale1To10RadioButton.TabIndex = 3
         Me.Scale1To10RadioButton.TabStop = True
         Me.Scale1To10RadioButton.Text = "Risk scale 1 to 10 (severity A to E)"
         Me.Scale1To10RadioButton.UseVisualStyleBackColor = True
@@ -81,7 +81,7 @@ Partial Class frmRiskHazardSelection
         Me.OK_Button.Location = New System.Drawing.Point(668, 347)
         Me.OK_Button.Name = "OK_Button"
         Me.OK_Button.Size = New System.Drawing.Size(75, 23)
-        Me.OK_Button.TabIndex = 2
+        Me.OK_Button.TabIndex = 0
         Me.OK_Button.Text = "OK"
         Me.OK_Button.UseVisualStyleBackColor = True
         '
@@ -91,7 +91,7 @@ Partial Class frmRiskHazardSelection
         Me.Cancel_Button.Location = New System.Drawing.Point(749, 347)
         Me.Cancel_Button.Name = "Cancel_Button"
         Me.Cancel_Button.Size = New System.Drawing.Size(75, 23)
-        Me.Cancel_Button.TabIndex = 3
+        Me.Cancel_Button.TabIndex = 1
         Me.Cancel_Button.Text = "Cancel"
         Me.Cancel_Button.UseVisualStyleBackColor = True
         '
