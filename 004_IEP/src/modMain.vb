@@ -1,0 +1,19 @@
+''' <summary>
+''' The IEP audits program: opens the data file as Safety Tracking does, logs in, checks the
+''' licence and shows the audits window until it is closed.
+''' </summary>
+Module modMain
+    Private dbConnection As New ADODB.Connection
+
+    Public Sub Main()
+        Dim config As New VelviLin.cSystemConfiguration(dbConnection)
+        config.Forms = Application.OpenForms
+        If Not File.Exists(config.DataFileName) Then config.CreateDatabase(config.DataFileName)
+        dbConnection.Open("driver=Microsoft Access Driver (*.mdb);uid=;pwd=" & config.DSNPassword & ";DBQ=" & config.DataFileName & ";")
+        If VelviLin.frmLogin.TryLogin(config) = DialogResult.No Then Exit Sub
+        config.DatabaseConnection = dbConnection
+        config.DatabaseVersionCheck()
+        config.CheckLIC()
+        Application.Run(New VelviLin.frmIEPMain(config))
+    End Sub
+End Module
