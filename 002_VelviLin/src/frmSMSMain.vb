@@ -442,7 +442,8 @@ Public Class frmSMSMain
         Me.Cursor = Cursors.Default
         f.ShowDialog(Me)
         Me.Cursor = Cursors.WaitCursor
-        ' The list is reloaded after the dialog closes, whatever the dialog result.
+        ' The lists are reloaded after the dialog closes, whatever the dialog result.
+        LoadSummaryListView()
         LoadEventsListView(SubcategoryListBox.SelectedItem)
         Me.Cursor = Cursors.Default
     End Sub
@@ -502,6 +503,7 @@ Public Class frmSMSMain
         SE.ReadFromDatabase(-1)
         bc.LoadEvent(SE)
         bc.ShowDialog(Me)
+        LoadSummaryListView()
         LoadEventsListView(SubcategoryListBox.SelectedItem)
     End Sub
 
@@ -532,10 +534,11 @@ Public Class frmSMSMain
     Private Sub DeleteEventToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteEventToolStripMenuItem.Click
         If EventsListView.SelectedIndices.Count > 0 Then
             Dim SE As New cSafetyEvent(dbConnection)
-            ' The event is read by its ID before the delete call, and the list is reloaded
+            ' The event is read by its ID before the delete call, and the lists are reloaded
             ' afterwards.
             SE.ReadFromDatabase(CLng(EventsListView.SelectedItems(0).Tag))
             SE.DeleteFromDatabase()
+            LoadSummaryListView()
             LoadEventsListView(SubcategoryListBox.SelectedItem)
         End If
     End Sub

@@ -62,6 +62,7 @@ Partial Public Class frmSafetyEventProperties
         Me.SaveToolStripButton.Enabled = False
         Me.PrintToolStripButton.Enabled = True
         Me.NewToolStripButton.Enabled = True
+        Me.ScoreLabel.Text = ""
 
         ' This runs last so its disabling overrides the enabled states set just above.
         SetupSecurity()
@@ -268,12 +269,14 @@ Partial Public Class frmSafetyEventProperties
             dtpClosed.Checked = False
         End If
 
+        ' Checked is set before Value, so the ValueChanged handler stores the date only when it is
+        ' checked.
         If mEvent.TrainingCompleted <> #12:00:00 AM# Then
-            dtpTrainingCompleted.Value = mEvent.TrainingCompleted
             dtpTrainingCompleted.Checked = True
+            dtpTrainingCompleted.Value = mEvent.TrainingCompleted
         Else
-            dtpTrainingCompleted.Value = Format(Now(), "dd-MMM-yyyy")
             dtpTrainingCompleted.Checked = False
+            dtpTrainingCompleted.Value = Format(Now(), "dd-MMM-yyyy")
         End If
 
         If mEvent.ManualDate <> #12:00:00 AM# Then
@@ -317,6 +320,8 @@ Partial Public Class frmSafetyEventProperties
             CategoryC_RadioButton.Checked = True
         ElseIf mEvent.Severity = cSafetyEvent.eEventSeverity.CategoryD Then
             CategoryD_RadioButton.Checked = True
+        ElseIf mEvent.Severity = cSafetyEvent.eEventSeverity.CategoryE Then
+            CategoryE_RadioButton.Checked = True
         End If
         ' The flags are numeric, and any nonzero value counts as set.
         DayCheckBox.Checked = mEvent.Day <> 0
@@ -540,7 +545,11 @@ Partial Public Class frmSafetyEventProperties
         mEvent.ResolutionActionByEmail = txtResolutionByEMail.Text
     End Sub
 
-    Private Sub dtpClosed_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpClosed.ValueChanged
+    ''' <summary>
+    ''' Mono's DateTimePicker raises no ValueChanged when its check box is ticked or cleared, so the
+    ''' picker's mouse and key releases also store the state. The other date pickers do the same.
+    ''' </summary>
+    Private Sub dtpClosed_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpClosed.ValueChanged, dtpClosed.MouseUp, dtpClosed.KeyUp
         If dtpClosed.Checked Then
             ' Formatting and parsing the date drops the time of day, so 14:30 on a date is stored
             ' as midnight of that date. Unchecking stores the zero date, which LoadEvent reads as
@@ -557,6 +566,200 @@ Partial Public Class frmSafetyEventProperties
 
     Private Sub rtfProbableCause_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtfProbableCause.TextChanged
         mEvent.ProbableCause = rtfProbableCause.Text
+    End Sub
+
+    Private Sub rtfPartiesInvolved_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtfPartiesInvolved.TextChanged
+        mEvent.PartiesInvolved = rtfPartiesInvolved.Text
+    End Sub
+
+    Private Sub rtfClosedBy_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtfClosedBy.TextChanged
+        mEvent.EventClosedBy = rtfClosedBy.Text
+    End Sub
+
+    Private Sub dtpDateOfEvent_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpDateOfEvent.ValueChanged
+        mEvent.DateOfEvent = dtpDateOfEvent.Value
+    End Sub
+
+    Private Sub dtpMeetingDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpMeetingDate.ValueChanged, dtpMeetingDate.MouseUp, dtpMeetingDate.KeyUp
+        If dtpMeetingDate.Checked Then
+            mEvent.EventReviewedDate = DateValue(Format(dtpMeetingDate.Value, "dd-MMM-yyyy"))
+        Else
+            mEvent.EventReviewedDate = #12:00:00 AM#
+        End If
+    End Sub
+
+    Private Sub dtpTrainingCompleted_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpTrainingCompleted.ValueChanged, dtpTrainingCompleted.MouseUp, dtpTrainingCompleted.KeyUp
+        If dtpTrainingCompleted.Checked Then
+            mEvent.TrainingCompleted = DateValue(Format(dtpTrainingCompleted.Value, "dd-MMM-yyyy"))
+        Else
+            mEvent.TrainingCompleted = #12:00:00 AM#
+        End If
+    End Sub
+
+    Private Sub ManualCompletedDateTimePicker_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ManualCompletedDateTimePicker.ValueChanged, ManualCompletedDateTimePicker.MouseUp, ManualCompletedDateTimePicker.KeyUp
+        If ManualCompletedDateTimePicker.Checked Then
+            mEvent.ManualDate = DateValue(Format(ManualCompletedDateTimePicker.Value, "dd-MMM-yyyy"))
+        Else
+            mEvent.ManualDate = #12:00:00 AM#
+        End If
+    End Sub
+
+    Private Sub TrainingByNameTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrainingByNameTextBox.TextChanged
+        mEvent.TrainingByName = TrainingByNameTextBox.Text
+    End Sub
+
+    Private Sub TrainingByTitleTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrainingByTitleTextBox.TextChanged
+        mEvent.TrainingByTitle = TrainingByTitleTextBox.Text
+    End Sub
+
+    Private Sub TrainingByPhoneNumberTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrainingByPhoneNumberTextBox.TextChanged
+        mEvent.TrainingByPhonenumber = TrainingByPhoneNumberTextBox.Text
+    End Sub
+
+    Private Sub TrainingByEMailTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrainingByEMailTextBox.TextChanged
+        mEvent.TrainingByEmail = TrainingByEMailTextBox.Text
+    End Sub
+
+    Private Sub TrainingRequiredForTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrainingRequiredForTextBox.TextChanged
+        mEvent.TrainingRequiredFor = TrainingRequiredForTextBox.Text
+    End Sub
+
+    Private Sub ProcedureRevisedByTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProcedureRevisedByTextBox.TextChanged
+        mEvent.ProcedureRevisedBy = ProcedureRevisedByTextBox.Text
+    End Sub
+
+    Private Sub ProcedureAddedToTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProcedureAddedToTextBox.TextChanged
+        mEvent.ProcedureAddedTo = ProcedureAddedToTextBox.Text
+    End Sub
+
+    ''' <summary>
+    ''' Checked is stored as a number, so a ticked box is stored as -1, the value the report and
+    ''' LoadEvent read as set.
+    ''' </summary>
+    Private Sub DayCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DayCheckBox.CheckedChanged
+        mEvent.Day = DayCheckBox.Checked
+    End Sub
+
+    Private Sub NightCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NightCheckBox.CheckedChanged
+        mEvent.Night = NightCheckBox.Checked
+    End Sub
+
+    Private Sub WinterCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WinterCheckBox.CheckedChanged
+        mEvent.Winter = WinterCheckBox.Checked
+    End Sub
+
+    Private Sub SpringCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpringCheckBox.CheckedChanged
+        mEvent.Spring = SpringCheckBox.Checked
+    End Sub
+
+    Private Sub SummerCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SummerCheckBox.CheckedChanged
+        mEvent.Summer = SummerCheckBox.Checked
+    End Sub
+
+    Private Sub FallCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FallCheckBox.CheckedChanged
+        mEvent.Fall = FallCheckBox.Checked
+    End Sub
+
+    Private Sub CategoryComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CategoryComboBox.SelectedIndexChanged
+        Dim Category As cSafetyCategory = CategoryComboBox.SelectedItem
+
+        ' With no category selected, the event's category is stored as 0, as for the area.
+        If Not IsNothing(Category) Then
+            mEvent.SafetyCategoryID = Category.SafetyCategoryID
+        Else
+            mEvent.SafetyCategoryID = 0
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The first checked button wins. With none checked, Likelihood keeps its value, but the score
+    ''' is still recalculated.
+    ''' </summary>
+    Private Sub UpdateLikelihood(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HighLikelihoodRadioButton.CheckedChanged, MediumLikelihoodRadioButton.CheckedChanged, LowLikelihoodRadioButton.CheckedChanged, RareLikelihoodRadioButton.CheckedChanged, VeryRareLikelihoodRadioButton.CheckedChanged, ExtremelyRareRadioButton.CheckedChanged
+        If HighLikelihoodRadioButton.Checked Then
+            mEvent.Likelihood = cSafetyEvent.eEventLikelihood.High
+        ElseIf MediumLikelihoodRadioButton.Checked Then
+            mEvent.Likelihood = cSafetyEvent.eEventLikelihood.Medium
+        ElseIf LowLikelihoodRadioButton.Checked Then
+            mEvent.Likelihood = cSafetyEvent.eEventLikelihood.Low
+        ElseIf RareLikelihoodRadioButton.Checked Then
+            mEvent.Likelihood = cSafetyEvent.eEventLikelihood.Rare
+        ElseIf VeryRareLikelihoodRadioButton.Checked Then
+            mEvent.Likelihood = cSafetyEvent.eEventLikelihood.VeryRare
+        ElseIf ExtremelyRareRadioButton.Checked Then
+            mEvent.Likelihood = cSafetyEvent.eEventLikelihood.ExtreamlyRare
+        End If
+        CalculateScore()
+    End Sub
+
+    Private Sub UpdateSeverity(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CategoryA_RadioButton.CheckedChanged, CategoryB_RadioButton.CheckedChanged, CategoryC_RadioButton.CheckedChanged, CategoryD_RadioButton.CheckedChanged, CategoryE_RadioButton.CheckedChanged
+        If CategoryA_RadioButton.Checked Then
+            mEvent.Severity = cSafetyEvent.eEventSeverity.CategoryA
+        ElseIf CategoryB_RadioButton.Checked Then
+            mEvent.Severity = cSafetyEvent.eEventSeverity.CategoryB
+        ElseIf CategoryC_RadioButton.Checked Then
+            mEvent.Severity = cSafetyEvent.eEventSeverity.CategoryC
+        ElseIf CategoryD_RadioButton.Checked Then
+            mEvent.Severity = cSafetyEvent.eEventSeverity.CategoryD
+        ElseIf CategoryE_RadioButton.Checked Then
+            mEvent.Severity = cSafetyEvent.eEventSeverity.CategoryE
+        End If
+        CalculateScore()
+    End Sub
+
+    Private Sub CalculateScore()
+        Dim ScoreText As String = ""
+        ' The colour and text come back through the ByRef parameters, on the chart that
+        ' RiskHazardChart names.
+        modSafetyEventScore.CalculateEventRiskScore(mEvent, ScorePictureBox.BackColor, ScoreText, mSystemConfiguration)
+        ScoreLabel.Text = ScoreText
+    End Sub
+
+    Private Sub NewToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewToolStripButton.Click
+        NewEventToolStripMenuItem_Click(sender, e)
+    End Sub
+
+    Private Sub NewEventToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewEventToolStripMenuItem.Click
+        ' The new event gets a dialog of its own on the same configuration; this one waits for it.
+        Dim NewEventForm As New frmSafetyEventProperties(mSystemConfiguration)
+        Dim NewEvent As New cSafetyEvent(dbConnection)
+        NewEvent.ReadFromDatabase(dcSafetyEvent.NEW_RECORD)
+        NewEventForm.LoadEvent(NewEvent)
+        NewEventForm.ShowDialog(Me)
+    End Sub
+
+    Private Sub PrintToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripButton.Click
+        Dim Document As New C1.C1PrintDocument.C1PrintDocument
+        Dim PreviewForm As New frmPrintPreview
+
+        ' The report is built from the event as saved, when saving is allowed.
+        If mEvent.HasChanged Then SaveRecord(False)
+
+        PreviewForm.C1PrintPreview.Document = Document
+        PreviewForm.Text = "Event: " & mEvent.DateOfEvent & " / " & mEvent.SafetyEventID
+        modEventReport.PrintEvent(Document, mEvent, mSystemConfiguration)
+        PreviewForm.Show()
+    End Sub
+
+    Private Sub SpellCheckToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpellCheckToolStripButton.Click
+        C1Spell1.MainDictFile = "C1sp_aec.DCT"
+
+        ' The text boxes of the tab on show are checked one after another.
+        If tabDocuments.SelectedTab Is tabWhatHappened Then
+            C1Spell1.CheckControl(rtfWhatHappened)
+            C1Spell1.CheckControl(rtfPartiesInvolved)
+            C1Spell1.CheckControl(rtfOtherWitnesess)
+        ElseIf tabDocuments.SelectedTab Is tabProbableCause Then
+            C1Spell1.CheckControl(rtfProbableCause)
+        ElseIf tabDocuments.SelectedTab Is tabResolution Then
+            C1Spell1.CheckControl(rtfResolution)
+        ElseIf tabDocuments.SelectedTab Is tabTrainingRequired Then
+            C1Spell1.CheckControl(rtfTrainingRequired)
+        ElseIf tabDocuments.SelectedTab Is tabProcedure Then
+            C1Spell1.CheckControl(rtfProcedure)
+        ElseIf tabDocuments.SelectedTab Is ResolutionTabPage Then
+            C1Spell1.CheckControl(rtfClosedBy)
+        End If
     End Sub
 
 #End Region
