@@ -1,6 +1,7 @@
 ''' <summary>
 ''' A text box followed by small browse buttons. NumberOfButtons shows the first buttons and hides
-''' the rest; the first two raise Button1Click and Button2Click.
+''' the rest, and 0 (as the forms set it) shows them all; the first two raise Button1Click and
+''' Button2Click.
 ''' </summary>
 Public Class TextBrowse
     Inherits System.Windows.Forms.UserControl
@@ -41,7 +42,7 @@ Public Class TextBrowse
     Public WriteOnly Property NumberOfButtons() As Integer
         Set(ByVal Value As Integer)
             For i As Integer = 0 To mButtons.Length - 1
-                mButtons(i).Visible = i < Value
+                mButtons(i).Visible = Value = 0 OrElse i < Value
             Next
         End Set
     End Property

@@ -39,7 +39,8 @@ Public Class frmLogin
         Dim LoginForm As frmLogin
         LoginForm = New frmLogin(systemconfiguration)
         LoginForm.SecurityTest()
-        TryLogin = LoginForm.DialogResult
+        ' Closing the window, like Cancel, logs nobody in.
+        TryLogin = If(LoginForm.DialogResult = Windows.Forms.DialogResult.Yes, Windows.Forms.DialogResult.Yes, Windows.Forms.DialogResult.No)
     End Function
 
     Private Sub SecurityTest()
@@ -57,7 +58,7 @@ Public Class frmLogin
             Dim WinDomain As String
             Dim rs As Recordset
             WinLoginID = UCase(Mid(My.User.Name, My.User.Name.LastIndexOf("\") + 2))
-            WinDomain = UCase(Mid(My.User.Name, 1, My.User.Name.LastIndexOf("\")))
+            WinDomain = UCase(UserDomain())
             rs = New Recordset
             rs.Open(selLoginWithDomain(WinLoginID, WinDomain), mSystemConfiguration.DatabaseConnection)
             If Not rs.EOF Then
@@ -127,6 +128,7 @@ Public Class frmLogin
                     PasswordTextBox.SelectAll()
                 End If
             Else
+                MsgBox("The password is not correct.")
                 PasswordTextBox.Focus()
                 PasswordTextBox.SelectAll()
             End If
@@ -168,7 +170,7 @@ Public Class frmLogin
                         CreateUser.txtName.Text = UCase(UsernameTextBox.Text)
                     ElseIf SecurityMode = 2 Then
                         WinLoginID = UCase(Mid(My.User.Name, My.User.Name.LastIndexOf("\") + 2))
-                        WinDomain = UCase(Mid(My.User.Name, 1, My.User.Name.LastIndexOf("\")))
+                        WinDomain = UCase(UserDomain())
                         'and readonly the text
                         CreateUser.txtName.Text = WinLoginID
                         CreateUser.txtSecType.Text = WinDomain
@@ -219,7 +221,7 @@ Public Class frmLogin
             Dim RegUserApp As Microsoft.Win32.RegistryKey
             Dim RegConfiguration As Microsoft.Win32.RegistryKey
             RegUserApp = Registry.CurrentUser.CreateSubKey("SMS\" & My.Application.Info.AssemblyName)
-            RegConfiguration = RegUserApp.OpenSubKey("Configuration", True)
+            RegConfiguration = RegUserApp.CreateSubKey("Configuration")
             RegConfiguration.SetValue("LastUser", UCase(user), Microsoft.Win32.RegistryValueKind.String)
             RegConfiguration.Close()
             RegUserApp.Close()

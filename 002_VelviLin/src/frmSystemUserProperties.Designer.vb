@@ -249,7 +249,6 @@ Partial Class frmSystemUserProperties
     Me.Label6.Size = New System.Drawing.Size(44, 13)
     Me.Label6.TabIndex = 0
     Me.Label6.Text = "Contact"
-    Me.Label6.Visible = False
     '
     'lblLastModified
     '
@@ -325,7 +324,6 @@ Partial Class frmSystemUserProperties
     Me.txbContact.Name = "txbContact"
     Me.txbContact.Size = New System.Drawing.Size(292, 20)
     Me.txbContact.TabIndex = 4
-    Me.txbContact.Visible = False
     '
     'frmSystemUserProperties
     '

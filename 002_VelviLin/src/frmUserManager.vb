@@ -20,7 +20,6 @@ Public Class frmUserManager
         AddUsersToGroupToolStripMenuItem.Enabled = canWrite
 
         LoadUsersListView()
-        LoadGroupsListView()
     End Sub
 
     Public Sub LoadUsersListView()
@@ -37,6 +36,8 @@ Public Class frmUserManager
             lvItem.SubItems.Add(If(User.LastLogin = Date.MinValue, "", User.LastLogin.ToString("MM/dd/yy HH:mm")))
             lvItem.SubItems.Add(If(User.AccountDisabled, "Yes", ""))
         Next
+        ' The groups list names the members, so a change of users reloads it too.
+        LoadGroupsListView()
     End Sub
 
     Public Sub LoadGroupsListView()
