@@ -116,10 +116,11 @@ Public Class frmChangeSecurityMode
                         End If
 
                         ' For "DOM\abc", LastIndexOf returns 3, so Mid$ from position 5 gives
-                        ' "ABC" and the domain is "DOM". A name without a backslash is the whole
-                        ' user name, in this computer's domain.
+                        ' "ABC" and Mid$(1, 3) gives "DOM". If the name has no backslash, the
+                        ' length is -1 and Mid$ raises an error, which the Catch below turns into
+                        ' the canceled message.
                         User = UCase$(Mid$(My.User.Name, My.User.Name.LastIndexOf("\") + 2))
-                        Domain = UCase$(UserDomain())
+                        Domain = UCase$(Mid$(My.User.Name, 1, My.User.Name.LastIndexOf("\")))
                         Dim rs As New ADODB.Recordset
                         rs.Open(selSecurityWithDomain(User, Domain), mSystemConfiguration.DatabaseConnection)
                         If rs.EOF Then

@@ -58,7 +58,7 @@ Public Class frmLogin
             Dim WinDomain As String
             Dim rs As Recordset
             WinLoginID = UCase(Mid(My.User.Name, My.User.Name.LastIndexOf("\") + 2))
-            WinDomain = UCase(UserDomain())
+            WinDomain = UCase(Mid(My.User.Name, 1, My.User.Name.LastIndexOf("\")))
             rs = New Recordset
             rs.Open(selLoginWithDomain(WinLoginID, WinDomain), mSystemConfiguration.DatabaseConnection)
             If Not rs.EOF Then
@@ -170,7 +170,7 @@ Public Class frmLogin
                         CreateUser.txtName.Text = UCase(UsernameTextBox.Text)
                     ElseIf SecurityMode = 2 Then
                         WinLoginID = UCase(Mid(My.User.Name, My.User.Name.LastIndexOf("\") + 2))
-                        WinDomain = UCase(UserDomain())
+                        WinDomain = UCase(Mid(My.User.Name, 1, My.User.Name.LastIndexOf("\")))
                         'and readonly the text
                         CreateUser.txtName.Text = WinLoginID
                         CreateUser.txtSecType.Text = WinDomain

@@ -126,7 +126,7 @@ Public Class frmSystemUserProperties
       LoadLists()
 
       If mSecType = 2 Then
-        Me.txtSecType.Text = UCase(UserDomain())
+        Me.txtSecType.Text = UCase(Mid(My.User.Name, 1, My.User.Name.LastIndexOf("\")))
       End If
 
 

@@ -1,15 +1,6 @@
 Module modSecuritySupport
 
     ''' <summary>
-    ''' The domain of the account in My.User.Name ("DOMAIN\USER"). A name without one, as Mono gives
-    ''' it, is a local account: its domain is this computer's, as Windows names it.
-    ''' </summary>
-    Friend Function UserDomain() As String
-        If My.User.Name.Contains("\") Then Return Mid(My.User.Name, 1, My.User.Name.LastIndexOf("\"))
-        Return Environment.UserDomainName
-    End Function
-
-    ''' <summary>
     ''' Walks the collection and every nested container to any depth. Text boxes become read-only so
     ''' their text can still be selected; the other input types have no such property and are
     ''' disabled instead. All other control types are left as they are.

@@ -63,6 +63,8 @@ Friend Class ModalAnswerer
     Private ReadOnly mTimer As New Timer With {.Interval = 200}
     Private ReadOnly mAnswers() As String
     Friend ReadOnly Shown As New List(Of String)
+    ''' <summary>Called with each modal window before it is answered, to fill in its fields.</summary>
+    Friend Fill As Action(Of Form)
 
     Friend Sub New(ByVal ParamArray answers() As String)
         mAnswers = answers
@@ -75,6 +77,7 @@ Friend Class ModalAnswerer
             If Not f.Modal OrElse Not f.Visible Then Continue For
             Dim message As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Shown.Add(f.Text & ": " & If(message Is Nothing, "", CStr(message.GetValue(f))))
+            If Fill IsNot Nothing Then Fill(f)
             Dim button As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) mAnswers.Contains(b.Text.Replace("&", "")))
             If button Is Nothing Then f.Close() Else button.PerformClick()
         Next
