@@ -39,7 +39,8 @@ Public Class frmLogin
         Dim LoginForm As frmLogin
         LoginForm = New frmLogin(systemconfiguration)
         LoginForm.SecurityTest()
-        TryLogin = LoginForm.DialogResult
+        ' Closing the window, like Cancel, logs nobody in.
+        TryLogin = If(LoginForm.DialogResult = Windows.Forms.DialogResult.Yes, Windows.Forms.DialogResult.Yes, Windows.Forms.DialogResult.No)
     End Function
 
     Private Sub SecurityTest()
@@ -127,6 +128,7 @@ Public Class frmLogin
                     PasswordTextBox.SelectAll()
                 End If
             Else
+                MsgBox("The password is not correct.")
                 PasswordTextBox.Focus()
                 PasswordTextBox.SelectAll()
             End If
@@ -219,7 +221,7 @@ Public Class frmLogin
             Dim RegUserApp As Microsoft.Win32.RegistryKey
             Dim RegConfiguration As Microsoft.Win32.RegistryKey
             RegUserApp = Registry.CurrentUser.CreateSubKey("SMS\" & My.Application.Info.AssemblyName)
-            RegConfiguration = RegUserApp.OpenSubKey("Configuration", True)
+            RegConfiguration = RegUserApp.CreateSubKey("Configuration")
             RegConfiguration.SetValue("LastUser", UCase(user), Microsoft.Win32.RegistryValueKind.String)
             RegConfiguration.Close()
             RegUserApp.Close()
