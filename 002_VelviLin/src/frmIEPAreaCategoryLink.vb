@@ -63,21 +63,20 @@ Public Class frmIEPAreaCategoryLink
     End Sub
 
     Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click
-        Dim dbConnection As Connection = mSystemConfiguration.DatabaseConnection
         ' Unchecked pairs are deleted, checked pairs inserted when missing.
         For Each ViewItem As ListViewItem In ListView.Items
             Dim ids As Long() = ViewItem.Tag
-            Dim strWhere As String = "FROM IEPAreaCategoryXRef" & vbCr
-            strWhere &= "WHERE IEPAreaID=" & ids(0) & vbCr
-            strWhere &= "AND IEPCategoryID=" & ids(1) & vbCr
             Try
+                Dim cmd As New Command()
+                cmd.ActiveConnection = mSystemConfiguration.DatabaseConnection
+                cmd.CommandText = If(ViewItem.Checked, "SELECT * ", "DELETE ") & "FROM IEPAreaCategoryXRef WHERE IEPAreaID=? AND IEPCategoryID=?"
+                cmd.Parameters.Append(cmd.CreateParameter("IEPAreaID", DataTypeEnum.adInteger, ParameterDirectionEnum.adParamInput, 4, ids(0)))
+                cmd.Parameters.Append(cmd.CreateParameter("IEPCategoryID", DataTypeEnum.adInteger, ParameterDirectionEnum.adParamInput, 4, ids(1)))
                 If Not ViewItem.Checked Then
-                    dbConnection.Execute("DELETE " & strWhere)
+                    cmd.Execute()
                 Else
                     Dim objRecordset As New Recordset()
-                    objRecordset.LockType = LockTypeEnum.adLockOptimistic
-                    objRecordset.CursorType = CursorTypeEnum.adOpenKeyset
-                    objRecordset.Open("SELECT * " & strWhere, dbConnection)
+                    objRecordset.Open(cmd, Type.Missing, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
                     If objRecordset.EOF Then
                         objRecordset.AddNew()
                         objRecordset.Fields("IEPAreaID").Value = ids(0)

@@ -152,9 +152,11 @@ Partial Public Class frmIEPAuditProperties
         Me.mAudit = EventValue
 
         If mAudit.IEPAuditID > 0 Then
+            Dim CategoryID As Long = mAudit.IEPCategoryID
             LoadAreaListBox()
             AreaComboBox.Text = CategoryDescription
-
+            ' Binding the first area's specifics selected the first of them; the audit's own comes back.
+            mAudit.IEPCategoryID = CategoryID
             LoadCategoryComboBox(mAudit.Category())
         Else
             LoadAreaListBox()
@@ -237,8 +239,8 @@ Partial Public Class frmIEPAuditProperties
             dtpTrainingCompleted.Value = mAudit.TrainingCompleted
             dtpTrainingCompleted.Checked = True
         Else
-            dtpTrainingCompleted.Value = FormatDateTime(Now, DateFormat.ShortDate)
             dtpTrainingCompleted.Checked = False
+            dtpTrainingCompleted.Value = FormatDateTime(Now, DateFormat.ShortDate)
         End If
 
         If mAudit.ManualDate <> CDate(Nothing) Then

@@ -96,6 +96,9 @@ Namespace OleDb
                         Next
                         dataTable.LoadDataRow(vals, True)
                     Next
+                    ' Mono's DataGridView misses the reset EndLoadData raises while it shows the
+                    ' table; a column added and removed makes it reload the rows.
+                    dataTable.Columns.Remove(dataTable.Columns.Add())
                     dataTable.EndLoadData()
                     Return res.Rows.Count
                 End Function)
