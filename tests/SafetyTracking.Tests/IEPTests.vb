@@ -66,7 +66,7 @@ Public Class IEPTests
     <Test>
     Public Sub NewAuditIsScoredCheckedSavedEditedAndPrinted()
         mConfig.DatabaseConnection.Execute("DELETE FROM IEPAreaCategoryXRef WHERE IEPAreaID=1 AND IEPCategoryID=3")
-        Dim chart As eRiskMatrixType = mConfig.RiskHazardChart
+        Dim chart As eRiskMatrixType = mConfig.RiskHazardChart ' creates the record the setter updates
         mConfig.RiskHazardChart = eRiskMatrixType.Scale_1_to_5
         mMain.NewAuditButton.PerformClick()
         Dim form As frmIEPAuditProperties = Open(Of frmIEPAuditProperties)()
