@@ -26,7 +26,9 @@ Partial Public Class frmIEPAuditProperties
         mAudit.ResolutionActionByEmail = txtResolutionByEMail.Text
     End Sub
 
-    Private Sub dtpClosed_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpClosed.ValueChanged
+    ' Mono's DateTimePicker raises no ValueChanged when its check box is ticked or cleared, so the
+    ' date pickers' mouse and key releases also store their state.
+    Private Sub dtpClosed_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpClosed.ValueChanged, dtpClosed.MouseUp, dtpClosed.KeyUp
         If dtpClosed.Checked Then
             ' Formatting to "dd-MMM-yyyy" and parsing back drops the time of day, so the stored
             ' date is always at midnight.
@@ -158,7 +160,7 @@ Partial Public Class frmIEPAuditProperties
     Private Sub rtfClosedBy_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtfClosedBy.TextChanged
         mAudit.AuditClosedBy = rtfClosedBy.Text
     End Sub
-    Private Sub dtpMeetingDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpMeetingDate.ValueChanged
+    Private Sub dtpMeetingDate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpMeetingDate.ValueChanged, dtpMeetingDate.MouseUp, dtpMeetingDate.KeyUp
         If dtpMeetingDate.Checked Then
             mAudit.AuditReviewedDate = DateValue(Format(dtpMeetingDate.Value, "dd-MMM-yyyy"))
         Else
@@ -182,7 +184,7 @@ Partial Public Class frmIEPAuditProperties
     Private Sub TrainingRequiredForTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrainingRequiredForTextBox.TextChanged
         mAudit.TrainingRequiredFor = Trim(TrainingRequiredForTextBox.Text)
     End Sub
-    Private Sub dtpTrainingCompleted_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpTrainingCompleted.ValueChanged
+    Private Sub dtpTrainingCompleted_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpTrainingCompleted.ValueChanged, dtpTrainingCompleted.MouseUp, dtpTrainingCompleted.KeyUp
         If dtpTrainingCompleted.Checked Then
             ' CDate of the date-only string gives the same midnight value as the DateValue calls
             ' elsewhere.
@@ -231,7 +233,7 @@ Partial Public Class frmIEPAuditProperties
         mAudit.Fall = FallCheckBox.Checked
     End Sub
 
-    Private Sub CompletedDateTimePicker_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ManualCompletedDateTimePicker.ValueChanged
+    Private Sub CompletedDateTimePicker_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ManualCompletedDateTimePicker.ValueChanged, ManualCompletedDateTimePicker.MouseUp, ManualCompletedDateTimePicker.KeyUp
         'NOTE: Format by DD-MMM-YYYY other servers can handle it
 
         If ManualCompletedDateTimePicker.Checked Then
