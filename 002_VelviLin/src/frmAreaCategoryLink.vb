@@ -100,6 +100,10 @@ Public Class frmAreaCategoryLink
         AreaCategoryList.UpdateAreaCategoryXRef()
     End Sub
 
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+
     Private Sub AreasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AreasToolStripMenuItem.Click
         Dim frmArea As New frmAreaList(mSystemConfiguration)
         frmArea.ShowDialog()

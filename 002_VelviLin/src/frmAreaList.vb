@@ -59,7 +59,11 @@ Public Class frmAreaList
         SafetyAreaTableAdapter.Connection = conn
 
         '   Fill the dataset with data from the Access database
+        '   (with the grid unbound: on Mono a grid holding only its new row starts a blank
+        '   record as soon as the first filled row becomes current)
+        DataGridView.DataSource = Nothing
         Me.SafetyAreaTableAdapter.Fill(Me.BitwiseSMSDataSet.SafetyArea)
+        DataGridView.DataSource = SafetyAreaBindingSource
 
         '// Set Readonly property of the Data Grid View based on the Write permission
         DataGridView.ReadOnly = Not Me.mSystemConfiguration.SystemUser(cSecurityFeature.Feature.SafetyArea, _
@@ -97,6 +101,16 @@ Public Class frmAreaList
         SafetyAreaTableAdapter.Update(Me.BitwiseSMSDataSet.SafetyArea)
         Me.Close()
 
+    End Sub
+
+    Private Sub DataGridView_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView.CellEndEdit
+        ' On Mono the grid drops a new row that is not committed here, and it cannot start a
+        ' second new row in the same window, so adding stops until the window opens again.
+        If e.RowIndex = DataGridView.NewRowIndex Then
+            SafetyAreaBindingSource.EndEdit()
+            DataGridView.AllowUserToAddRows = False
+            SafetyAreaBindingSource.ResetBindings(False)
+        End If
     End Sub
 #End Region
 

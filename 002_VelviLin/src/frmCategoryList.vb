@@ -62,7 +62,11 @@ Public Class frmCategoryList
         SafetyCategoryTableAdapter.Connection = conn
 
         '   Fill the dataset with data from the Access database
+        '   (with the grid unbound: on Mono a grid holding only its new row starts a blank
+        '   record as soon as the first filled row becomes current)
+        DataGridView1.DataSource = Nothing
         Me.SafetyCategoryTableAdapter.Fill(Me.BitwiseSMSDataSet.SafetyCategory)
+        DataGridView1.DataSource = SafetyCategoryBindingSource
 
         '// Set Readonly property of the Data Grid View based on the Write permission
         DataGridView1.ReadOnly = Not Me.mSystemConfiguration.SystemUser(cSecurityFeature.Feature.SafetyCategory, _
@@ -78,6 +82,16 @@ Public Class frmCategoryList
         ' unsaved.
         SafetyCategoryTableAdapter.Update(Me.BitwiseSMSDataSet.SafetyCategory)
         Me.Close()
+    End Sub
+
+    Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
+        ' On Mono the grid drops a new row that is not committed here, and it cannot start a
+        ' second new row in the same window, so adding stops until the window opens again.
+        If e.RowIndex = DataGridView1.NewRowIndex Then
+            SafetyCategoryBindingSource.EndEdit()
+            DataGridView1.AllowUserToAddRows = False
+            SafetyCategoryBindingSource.ResetBindings(False)
+        End If
     End Sub
 #End Region
 End Class
