@@ -77,6 +77,7 @@ Public Class frmAreaList
         Try
             ' This runs on every close, including the one OK triggers, so edits made without
             ' pressing OK are still saved.
+            DropBlankNewRows()
             Me.SafetyAreaTableAdapter.Update(Me.BitwiseSMSDataSet)
             '   VS 2005
             Me.SafetyAreaTableAdapter.Connection.Close()
@@ -96,6 +97,7 @@ Public Class frmAreaList
         ' Commits the cell edit still in progress into its row; without it the last typed value is
         ' not in the table when Update runs.
         SafetyAreaBindingSource.EndEdit()
+        DropBlankNewRows()
         ' Update writes only added, changed or deleted rows and then marks them unchanged, so the
         ' Update in FormClosing finds nothing left from this save.
         SafetyAreaTableAdapter.Update(Me.BitwiseSMSDataSet.SafetyArea)
@@ -111,6 +113,14 @@ Public Class frmAreaList
             DataGridView.AllowUserToAddRows = False
             SafetyAreaBindingSource.ResetBindings(False)
         End If
+    End Sub
+
+    ' Mono's grid leaves a blank record behind each time its new row is entered and left without
+    ' typing; only rows given a name are new areas.
+    Private Sub DropBlankNewRows()
+        For Each blank As DataRow In BitwiseSMSDataSet.SafetyArea.Select("Name IS NULL", "", DataViewRowState.Added)
+            blank.Delete()
+        Next
     End Sub
 #End Region
 

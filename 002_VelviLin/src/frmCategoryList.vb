@@ -78,6 +78,7 @@ Public Class frmCategoryList
         ' Commits the cell edit still in progress into its row; without it the last typed value is
         ' not saved.
         SafetyCategoryBindingSource.EndEdit()
+        DropBlankNewRows()
         ' This is the only save on this form; closing the window any other way leaves edits
         ' unsaved.
         SafetyCategoryTableAdapter.Update(Me.BitwiseSMSDataSet.SafetyCategory)
@@ -92,6 +93,14 @@ Public Class frmCategoryList
             DataGridView1.AllowUserToAddRows = False
             SafetyCategoryBindingSource.ResetBindings(False)
         End If
+    End Sub
+
+    ' Mono's grid leaves a blank record behind each time its new row is entered and left without
+    ' typing; only rows given a name are new categories.
+    Private Sub DropBlankNewRows()
+        For Each blank As DataRow In BitwiseSMSDataSet.SafetyCategory.Select("Name IS NULL", "", DataViewRowState.Added)
+            blank.Delete()
+        Next
     End Sub
 #End Region
 End Class

@@ -57,9 +57,9 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' S4: a new area typed into the grid's new row, a renamed and an inactivated area and a new
-    ''' category are saved by OK, a new link is saved by the link window, and the main window's
-    ''' lists follow once its menu items have run.
+    ''' S4: a new area typed into the grid's new row (once left blank), a renamed and an
+    ''' inactivated area and a new category are saved by OK, a new link is saved by the link
+    ''' window, and the main window's lists follow once its menu items have run.
     ''' </summary>
     <Test>
     Public Sub AreaCategoryAndLinkEditsReachTheMainWindow()
@@ -69,7 +69,9 @@ Public Class MainWindowTests
         Try
             Dim areas As New frmAreaList(config)
             areas.Show()
-            TypeInto(areas.DataGridView, 4, "Hangar West")
+            areas.DataGridView.CurrentCell = areas.DataGridView(0, 4)
+            areas.DataGridView.CurrentCell = areas.DataGridView(0, 0)
+            TypeInto(areas.DataGridView, areas.DataGridView.NewRowIndex, "Hangar West")
             TypeInto(areas.DataGridView, 1, "FBO East")
             areas.DataGridView.CurrentCell = areas.DataGridView(1, 3)
             areas.DataGridView.CurrentCell.Value = True
