@@ -62,7 +62,11 @@ Public Class frmCategoryList
         SafetyCategoryTableAdapter.Connection = conn
 
         '   Fill the dataset with data from the Access database
+        '   (with the grid unbound: on Mono a grid holding only its new row starts a blank
+        '   record as soon as the first filled row becomes current)
+        DataGridView1.DataSource = Nothing
         Me.SafetyCategoryTableAdapter.Fill(Me.BitwiseSMSDataSet.SafetyCategory)
+        DataGridView1.DataSource = SafetyCategoryBindingSource
 
         '// Set Readonly property of the Data Grid View based on the Write permission
         DataGridView1.ReadOnly = Not Me.mSystemConfiguration.SystemUser(cSecurityFeature.Feature.SafetyCategory, _
@@ -74,10 +78,29 @@ Public Class frmCategoryList
         ' Commits the cell edit still in progress into its row; without it the last typed value is
         ' not saved.
         SafetyCategoryBindingSource.EndEdit()
+        DropBlankNewRows()
         ' This is the only save on this form; closing the window any other way leaves edits
         ' unsaved.
         SafetyCategoryTableAdapter.Update(Me.BitwiseSMSDataSet.SafetyCategory)
         Me.Close()
+    End Sub
+
+    Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
+        ' On Mono the grid drops a new row that is not committed here, and it cannot start a
+        ' second new row in the same window, so adding stops until the window opens again.
+        If e.RowIndex = DataGridView1.NewRowIndex Then
+            SafetyCategoryBindingSource.EndEdit()
+            DataGridView1.AllowUserToAddRows = False
+            SafetyCategoryBindingSource.ResetBindings(False)
+        End If
+    End Sub
+
+    ' Mono's grid leaves a blank record behind each time its new row is entered and left without
+    ' typing; only rows given a name are new categories.
+    Private Sub DropBlankNewRows()
+        For Each blank As DataRow In BitwiseSMSDataSet.SafetyCategory.Select("Name IS NULL", "", DataViewRowState.Added)
+            blank.Delete()
+        Next
     End Sub
 #End Region
 End Class
