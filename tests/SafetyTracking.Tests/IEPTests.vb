@@ -99,8 +99,8 @@ Public Class IEPTests
     End Sub
 
     ''' <summary>
-    ''' Job I3: an area renamed in the areas grid, a specific added and one deleted with its links,
-    ''' and links between areas and specifics changed.
+    ''' Job I3: an area renamed and one added in the areas grid, a specific added and one deleted
+    ''' with its links, and links between areas and specifics changed.
     ''' </summary>
     <Test>
     Public Sub AreasSpecificsAndTheirLinksAreEdited()
@@ -108,7 +108,12 @@ Public Class IEPTests
         Dim areas As frmIEPAreaList = Open(Of frmIEPAreaList)()
         Assert.AreEqual("Ground Operations", areas.DataGridView.Rows(2).Cells(0).Value)
         areas.DataGridView.Rows(0).Cells(0).Value = "Flight Ops"
+        areas.DataGridView.CurrentCell = areas.DataGridView(0, areas.DataGridView.NewRowIndex)
+        areas.DataGridView.BeginEdit(True)
+        areas.DataGridView.EditingControl.Text = "Terminal"
+        areas.DataGridView.EndEdit()
         areas.OKButton.PerformClick()
+        Assert.AreEqual(4, TestSupport.Scalar(mConfig, "SELECT Count(*) FROM IEPArea"))
         Assert.AreEqual("Flight Ops", mMain.AreaListBox.Items(1).ToString())
 
         mMain.CategoriesToolStripMenuItem.PerformClick()
