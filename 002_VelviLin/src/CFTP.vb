@@ -1,6 +1,6 @@
 Public Class cFTP
 
-    Private ftpServerIP As String = "203.0.113.5"
+    Private ftpServerIP As String = My.MySettings.Default.FTPServer
     Private ftpUserID As String = "ftp_user_placeholder"
     Private ftpPassword As String = "ftp_password_placeholder"
 

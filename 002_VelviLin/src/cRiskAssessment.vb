@@ -142,9 +142,9 @@ Partial Public Class cRiskAssessment
         Dim readReturn As ReadStatus = MyBase.ReadFromDatabase(dbRiskAssessmentID)
 
         If Not readReturn = ReadStatus.ReadFailed Then
-            ' The cached area gets the new ID first. That way the RiskAreaID setter on the next
-            ' line finds a match and keeps the cached object instead of clearing it.
-            Me.RiskArea(True).RiskAreaID = dbRiskAreaID
+            ' The cached area reads the given area first. That way the RiskAreaID setter on the
+            ' next line finds a match and keeps the cached object instead of clearing it.
+            Me.RiskArea(True).ReadFromDatabase(dbRiskAreaID)
             Me.RiskAreaID = dbRiskAreaID
             ' A missing record becomes a new assessment in the given area, seeded with the cached
             ' area's bracket values.

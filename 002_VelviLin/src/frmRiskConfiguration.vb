@@ -286,9 +286,9 @@ Public Class frmRiskConfiguration
         End If
 
         RiskCriteria.RiskAreaID = RiskArea.RiskAreaID
-        ' Sets the ID on the criteria's category object as well as on the criteria's own field, so
-        ' both carry the parent category.
-        RiskCriteria.RiskCategory(True).RiskCategoryID = RiskCategory.RiskCategoryID
+        ' Reads the parent category into the criteria's category object and sets the criteria's own
+        ' field, so both carry the parent category.
+        RiskCriteria.RiskCategory(True).ReadFromDatabase(RiskCategory.RiskCategoryID)
         RiskCriteria.RiskCategoryID = RiskCategory.RiskCategoryID
 
         Dim myRiskCriteriaProperties As frmRiskCriteriaProperties = New frmRiskCriteriaProperties(RiskCriteria, mSystemConfiguration)

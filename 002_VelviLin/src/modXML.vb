@@ -147,7 +147,7 @@ Module modXML
                     If DataSet2.Tables("SystemInformation").Rows(RowCount).Item("Key") = "DatabaseID" Then
                         DatabaseID = CStr(DataSet2.Tables("SystemInformation").Rows(RowCount).Item("Value"))
                     ElseIf DataSet2.Tables("SystemInformation").Rows(RowCount).Item("Key") = "LIC" Then
-                        Licensee = CStr(DataSet2.Tables("SystemInformation").Rows(RowCount).Item("Value"))
+                        Licensee = New DESEncryption().Decrypt(Convert.FromBase64String(CStr(DataSet2.Tables("SystemInformation").Rows(RowCount).Item("Value"))))
                     End If
                 Next RowCount
 
@@ -159,7 +159,7 @@ Module modXML
                     End If
                 End If
 
-                ' The file's LIC value is compared as it stands with the local licensee.
+                ' The file's LIC value is decrypted and compared with the local licensee.
                 ' DefaultButton2 makes No the default, so pressing Enter stops the import.
                 If systemConfiguration.Licensee <> Licensee Then
                     If MsgBox("Your trying to import data from " & Licensee & " is this correct?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then
@@ -528,7 +528,7 @@ Module modXML
                                     dataDetailRow = DataSet1.Tables("RiskAssessmentDetail").Rows(DetailCount)
                                     If dataDetailRow.Item("RiskAssessmentID") = lngRiskAssessmentID Then
                                         'Only add one if the risk criteria exists
-                                        riskDetail = riskAssessment.Detail.Item(CLng(dataDetailRow.Item("RiskCriteriaID")))
+                                        riskDetail = riskAssessment.Detail.ItemWithCriteriaID(CLng(dataDetailRow.Item("RiskCriteriaID")))
                                         ' Detail rows whose RiskCriteriaID has no entry in
                                         ' riskAssessment.Detail are skipped, not added.
                                         If Not IsNothing(riskDetail) Then
@@ -549,7 +549,7 @@ Module modXML
                                             End If
                                             Try
                                                 If Not IsDBNull(dataDetailRow.Item("Remarks")) Then
-                                                    riskAssessment.UserText2 = CStr(dataDetailRow.Item("Remarks"))
+                                                    riskDetail.Remarks = CStr(dataDetailRow.Item("Remarks"))
                                                 End If
                                             Catch ex As Exception
                                             End Try

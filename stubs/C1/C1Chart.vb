@@ -322,7 +322,7 @@ Namespace C1.Win.C1Chart
                 Using bmp As Bitmap = ToBitmap(Math.Max(400, Width), Math.Max(300, Height))
                     bmp.Save(file, System.Drawing.Imaging.ImageFormat.Png)
                 End Using
-                MessageBox.Show("The chart could not be printed (" & ex.Message & ")." & vbCrLf & "It was saved as " & file, "Print Chart")
+                MessageBox.Show("No printer is set up here, so the chart was saved as " & file, "Print Chart")
             End Try
         End Sub
 

@@ -2,7 +2,8 @@ Namespace My
 
     ''' <summary>
     ''' The library's settings: the addresses of the licence and version web service, which the
-    ''' proxies in localhost/ read. They point at the stand-in service on this machine.
+    ''' proxies in localhost/ read, and of the FTP server that cFTP uploads to. They point at the
+    ''' stand-ins on this machine.
     ''' </summary>
     Partial Friend NotInheritable Class MySettings
         Inherits Global.System.Configuration.ApplicationSettingsBase
@@ -30,6 +31,14 @@ Namespace My
         Public ReadOnly Property TelroTroTools_localhost_TelroTroWebService() As String
             Get
                 Return CType(Me("TelroTroTools_localhost_TelroTroWebService"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("127.0.0.1:2121")> _
+        Public ReadOnly Property FTPServer() As String
+            Get
+                Return CType(Me("FTPServer"), String)
             End Get
         End Property
     End Class
