@@ -179,7 +179,7 @@ Partial Public Class cRiskAssessment
         If saveReturn <> SaveStatus.SaveFailed Then
             ' Details are saved only when the parent save did not fail. The parent's ID is read
             ' after the base save, so the details get the ID as it stands after saving.
-            mRiskAssessmentDetailCollection.SaveToDatabase(MyBase.RiskAssessmentID)
+            Detail.SaveToDatabase(MyBase.RiskAssessmentID)
         End If
         ' The flag is cleared even when the save returned SaveFailed.
         HasChanged = False
