@@ -48,7 +48,7 @@ Public Class RiskAssessmentTests
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList() : f.Close() : Next
     End Sub
 
-    Private Shared Sub ClickGrid(ByVal grid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal row As Integer, ByVal col As Integer)
+    Friend Shared Sub ClickGrid(ByVal grid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal row As Integer, ByVal col As Integer)
         grid.Row = row : grid.Col = col
         Dim cell As System.Drawing.Rectangle = grid.GetCellDisplayRectangle(col, row - 1, False)
         Mouse(grid, "OnMouseClick", cell.X + 2, cell.Y + 2)
