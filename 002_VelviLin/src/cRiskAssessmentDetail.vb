@@ -142,7 +142,7 @@ Public Class cRiskAssessmentDetail
     Public Property RiskAssessment(Optional ByVal AutoLoadFromDb As Boolean = True) As cRiskAssessment
         Get
             If VB.IsNothing(mRiskAssessment) Then
-                mRiskAssessment = New cRiskAssessment(CType(CObj(dbConnection), cSystemConfiguration))
+                mRiskAssessment = New cRiskAssessment(New cSystemConfiguration(dbConnection))
                 If AutoLoadFromDb Then
                     mRiskAssessment.ReadFromDatabase(MyBase.RiskAssessmentID)
                 End If
