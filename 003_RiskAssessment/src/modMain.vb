@@ -6,6 +6,8 @@ Module modMain
     Private dbConnection As New ADODB.Connection
 
     Public Sub Main()
+        ' The account that runs the program, which the domain login reads from My.User.
+        Threading.Thread.CurrentPrincipal = New Security.Principal.WindowsPrincipal(Security.Principal.WindowsIdentity.GetCurrent())
         Dim config As New VelviLin.cSystemConfiguration(dbConnection)
         config.Forms = Application.OpenForms
         If Not File.Exists(config.DataFileName) Then config.CreateDatabase(config.DataFileName)
