@@ -11,10 +11,7 @@ Public Class IEPTests
     ''' </summary>
     <SetUp>
     Public Sub OpenMainWindow()
-        mConfig = TestSupport.NewDataFile()
-        frmLogin.TryLogin(mConfig)
-        mConfig.dte = Date.UtcNow.AddDays(30)
-        mConfig.Forms = Application.OpenForms
+        mConfig = TestSupport.LicensedDataFile()
         mMain = New frmIEPMain(mConfig)
         mMain.Show()
     End Sub

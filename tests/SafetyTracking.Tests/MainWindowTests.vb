@@ -8,14 +8,6 @@ Imports System.Threading
 <TestFixture, Apartment(ApartmentState.STA)>
 Public Class MainWindowTests
 
-    Private Shared Function Licensed() As cSystemConfiguration
-        Dim config As cSystemConfiguration = TestSupport.NewDataFile()
-        frmLogin.TryLogin(config)
-        config.dte = Date.UtcNow.AddDays(30)
-        config.Forms = Application.OpenForms
-        Return config
-    End Function
-
     Private Shared Function Texts(ByVal items As IEnumerable) As List(Of String)
         Return items.Cast(Of Object).Select(Function(i) If(TypeOf i Is ListViewItem, String.Join("|", CType(i, ListViewItem).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text)), i.ToString())).ToList()
     End Function
@@ -34,7 +26,7 @@ Public Class MainWindowTests
     ''' </summary>
     <Test>
     Public Sub BrowseFiltersTheSummaryAndEventsByAreaAndCategory()
-        Dim config As cSystemConfiguration = Licensed()
+        Dim config As cSystemConfiguration = TestSupport.LicensedDataFile()
         Dim anEvent As New cSafetyEvent(config.DatabaseConnection)
         anEvent.SafetyAreaID = 1 : anEvent.SafetyCategoryID = 1 : anEvent.DateOfEvent = #3/4/2026 10:30:00 AM#
         anEvent.ReportedByName = "" : anEvent.WhatHappened = "Tug backed into a stand"
@@ -63,7 +55,7 @@ Public Class MainWindowTests
     ''' </summary>
     <Test>
     Public Sub AreaCategoryAndLinkEditsReachTheMainWindow()
-        Dim config As cSystemConfiguration = Licensed()
+        Dim config As cSystemConfiguration = TestSupport.LicensedDataFile()
         Dim main As New frmSMSMain(config)
         main.Show()
         Try
@@ -105,7 +97,7 @@ Public Class MainWindowTests
     ''' </summary>
     <Test>
     Public Sub ExportsWriteTheSummaryAndEventsThroughExcel()
-        Dim config As cSystemConfiguration = Licensed()
+        Dim config As cSystemConfiguration = TestSupport.LicensedDataFile()
         Dim docs As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
         File.Delete(Path.Combine(docs, "SMS Stats.csv"))
         File.Delete(Path.Combine(docs, "Event Summary.csv"))
@@ -131,7 +123,7 @@ Public Class MainWindowTests
     ''' </summary>
     <Test>
     Public Sub ConfigurationStoresAndShowsItsSettings()
-        Dim config As cSystemConfiguration = Licensed()
+        Dim config As cSystemConfiguration = TestSupport.LicensedDataFile()
         Dim main As New frmSMSMain(config)
         main.Show()
         Try

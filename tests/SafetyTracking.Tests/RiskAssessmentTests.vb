@@ -12,10 +12,7 @@ Public Class RiskAssessmentTests
     ''' the default area's assessment list shown.
     ''' </summary>
     Friend Shared Function OpenList(ByRef config As cSystemConfiguration) As frmRiskAssessmentList
-        config = TestSupport.NewDataFile()
-        frmLogin.TryLogin(config)
-        config.dte = Date.UtcNow.AddDays(30)
-        config.Forms = Application.OpenForms
+        config = TestSupport.LicensedDataFile()
         OpenList = New frmRiskAssessmentList(config.DefaultRiskArea, config)
         OpenList.Show()
     End Function

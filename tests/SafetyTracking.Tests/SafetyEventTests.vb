@@ -11,9 +11,7 @@ Public Class SafetyEventTests
     ''' </summary>
     <Test>
     Public Sub NewEditPrintAndDeleteAnEventFromTheMainWindow()
-        Dim config As cSystemConfiguration = TestSupport.NewDataFile()
-        frmLogin.TryLogin(config)
-        config.dte = Date.UtcNow.AddDays(30)
+        Dim config As cSystemConfiguration = TestSupport.LicensedDataFile()
         If config.RiskHazardChart = eRiskMatrixType.NotSet Then config.RiskHazardChart = eRiskMatrixType.Scale_1_to_10
         Dim main As New frmSMSMain(config)
         main.Show()

@@ -35,6 +35,17 @@ Public Class TestSupport
         Return config
     End Function
 
+    ''' <summary>
+    ''' A new data file as the start opens it, logged in, behind the licence check.
+    ''' </summary>
+    Friend Shared Function LicensedDataFile() As cSystemConfiguration
+        Dim config As cSystemConfiguration = NewDataFile()
+        frmLogin.TryLogin(config)
+        config.dte = Date.UtcNow.AddDays(30)
+        config.Forms = Application.OpenForms
+        Return config
+    End Function
+
     Friend Shared Function NewFolder() As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "sst-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
