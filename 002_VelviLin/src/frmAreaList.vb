@@ -77,7 +77,7 @@ Public Class frmAreaList
         Try
             ' This runs on every close, including the one OK triggers, so edits made without
             ' pressing OK are still saved.
-            DropBlankNewRows()
+            DropBlankNewRows(BitwiseSMSDataSet.SafetyArea)
             Me.SafetyAreaTableAdapter.Update(Me.BitwiseSMSDataSet)
             '   VS 2005
             Me.SafetyAreaTableAdapter.Connection.Close()
@@ -97,7 +97,7 @@ Public Class frmAreaList
         ' Commits the cell edit still in progress into its row; without it the last typed value is
         ' not in the table when Update runs.
         SafetyAreaBindingSource.EndEdit()
-        DropBlankNewRows()
+        DropBlankNewRows(BitwiseSMSDataSet.SafetyArea)
         ' Update writes only added, changed or deleted rows and then marks them unchanged, so the
         ' Update in FormClosing finds nothing left from this save.
         SafetyAreaTableAdapter.Update(Me.BitwiseSMSDataSet.SafetyArea)
@@ -106,21 +106,7 @@ Public Class frmAreaList
     End Sub
 
     Private Sub DataGridView_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView.CellEndEdit
-        ' On Mono the grid drops a new row that is not committed here, and it cannot start a
-        ' second new row in the same window, so adding stops until the window opens again.
-        If e.RowIndex = DataGridView.NewRowIndex Then
-            SafetyAreaBindingSource.EndEdit()
-            DataGridView.AllowUserToAddRows = False
-            SafetyAreaBindingSource.ResetBindings(False)
-        End If
-    End Sub
-
-    ' Mono's grid leaves a blank record behind each time its new row is entered and left without
-    ' typing; only rows given a name are new areas.
-    Private Sub DropBlankNewRows()
-        For Each blank As DataRow In BitwiseSMSDataSet.SafetyArea.Select("Name IS NULL", "", DataViewRowState.Added)
-            blank.Delete()
-        Next
+        CommitNewRow(DataGridView, SafetyAreaBindingSource, e.RowIndex)
     End Sub
 #End Region
 

@@ -78,7 +78,7 @@ Public Class frmCategoryList
         ' Commits the cell edit still in progress into its row; without it the last typed value is
         ' not saved.
         SafetyCategoryBindingSource.EndEdit()
-        DropBlankNewRows()
+        DropBlankNewRows(BitwiseSMSDataSet.SafetyCategory)
         ' This is the only save on this form; closing the window any other way leaves edits
         ' unsaved.
         SafetyCategoryTableAdapter.Update(Me.BitwiseSMSDataSet.SafetyCategory)
@@ -86,21 +86,7 @@ Public Class frmCategoryList
     End Sub
 
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
-        ' On Mono the grid drops a new row that is not committed here, and it cannot start a
-        ' second new row in the same window, so adding stops until the window opens again.
-        If e.RowIndex = DataGridView1.NewRowIndex Then
-            SafetyCategoryBindingSource.EndEdit()
-            DataGridView1.AllowUserToAddRows = False
-            SafetyCategoryBindingSource.ResetBindings(False)
-        End If
-    End Sub
-
-    ' Mono's grid leaves a blank record behind each time its new row is entered and left without
-    ' typing; only rows given a name are new categories.
-    Private Sub DropBlankNewRows()
-        For Each blank As DataRow In BitwiseSMSDataSet.SafetyCategory.Select("Name IS NULL", "", DataViewRowState.Added)
-            blank.Delete()
-        Next
+        CommitNewRow(DataGridView1, SafetyCategoryBindingSource, e.RowIndex)
     End Sub
 #End Region
 End Class

@@ -35,7 +35,7 @@ Public Class frmIEPAreaList
         Try
             ' Closing saves any pending changes again; errors are only shown and do not stop the
             ' close.
-            DropBlankNewRows()
+            DropBlankNewRows(BitwiseSMSDataSet.IEPArea)
             Me.IEPAreaTableAdapter.Update(Me.BitwiseSMSDataSet)
             Me.IEPAreaTableAdapter.Connection.Close()
         Catch ex As Exception
@@ -48,7 +48,7 @@ Public Class frmIEPAreaList
 
         ' Commits the row still being edited to the table so Update writes it too.
         Me.IEPAreaBindingSource.EndEdit()
-        DropBlankNewRows()
+        DropBlankNewRows(BitwiseSMSDataSet.IEPArea)
         Me.IEPAreaTableAdapter.Update(Me.BitwiseSMSDataSet.IEPArea)
 
         Me.Cursor = Cursors.WaitCursor
@@ -65,21 +65,7 @@ Public Class frmIEPAreaList
     End Sub
 
     Private Sub DataGridView_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView.CellEndEdit
-        ' On Mono the grid drops a new row that is not committed here, and it cannot start a
-        ' second new row in the same window, so adding stops until the window opens again.
-        If e.RowIndex = DataGridView.NewRowIndex Then
-            IEPAreaBindingSource.EndEdit()
-            DataGridView.AllowUserToAddRows = False
-            IEPAreaBindingSource.ResetBindings(False)
-        End If
-    End Sub
-
-    ' Mono's grid leaves a blank record behind each time its new row is entered and left without
-    ' typing; only rows given a name are new areas.
-    Private Sub DropBlankNewRows()
-        For Each blank As DataRow In BitwiseSMSDataSet.IEPArea.Select("Name IS NULL", "", DataViewRowState.Added)
-            blank.Delete()
-        Next
+        CommitNewRow(DataGridView, IEPAreaBindingSource, e.RowIndex)
     End Sub
 
 End Class
