@@ -396,6 +396,7 @@ Partial Public Class frmIEPAuditProperties
         ' The same collection instance is rebound, so the data source is cleared first to make the
         ' combo pick up the new items.
         CategoryComboBox.DataSource = Nothing
+        CType(CategoryComboBox.BindingContext(mCategoryCollection), CurrencyManager).Refresh()
         CategoryComboBox.DataSource = mCategoryCollection
 
         If ValueFound <> "" Then

@@ -173,9 +173,11 @@ Public Class frmSMSMain
         rs.Close()
         rs = Nothing  'clean up
 
-        ' Rebinding picks the first item and raises SelectedIndexChanged, which reloads the
-        ' categories and, through them, the summary and events.
+        ' Rebinding selects the binding's position, refreshed to lie within the new list (the first
+        ' item on the first load), and raises SelectedIndexChanged, which reloads the categories
+        ' and, through them, the summary and events.
         AreaListBox.DataSource = Nothing 'force a full refresh
+        CType(AreaListBox.BindingContext(mAreaCollection), CurrencyManager).Refresh()
         AreaListBox.DataSource = mAreaCollection
 
     End Sub
@@ -234,6 +236,7 @@ Public Class frmSMSMain
         rs = Nothing  'clean up
 
         SubcategoryListBox.DataSource = Nothing 'force a full refresh
+        CType(SubcategoryListBox.BindingContext(mAreaSubcategoryCollection), CurrencyManager).Refresh()
         SubcategoryListBox.DataSource = mAreaSubcategoryCollection
 
 

@@ -431,6 +431,7 @@ Partial Public Class frmSafetyEventProperties
 
             ' point the combo file to the filenumd collection
             CategoryComboBox.DataSource = Nothing
+            CType(CategoryComboBox.BindingContext(mCategoryCollection), CurrencyManager).Refresh()
             CategoryComboBox.DataSource = mCategoryCollection
 
             ' try to set the file number to whatever is being currently displayed

@@ -49,6 +49,40 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
+    ''' S2: an area with fewer categories than the last category chosen, and Edit Areas making the
+    ''' chosen area inactive, still leave an item selected that the lists below follow.
+    ''' </summary>
+    <Test>
+    Public Sub ShorterListsAfterAChoiceStillSelectAnItem()
+        Dim config As cSystemConfiguration = TestSupport.LicensedDataFile()
+        config.DatabaseConnection.Execute("DELETE FROM SafetyAreaCategoryXRef WHERE SafetyAreaID=3 AND SafetyCategoryID>8")
+        Dim anEvent As New cSafetyEvent(config.DatabaseConnection)
+        anEvent.SafetyAreaID = 3 : anEvent.SafetyCategoryID = 6 : anEvent.DateOfEvent = #3/4/2026#
+        anEvent.SaveToDatabase()
+        Dim main As New frmSMSMain(config)
+        main.Show()
+        Try
+            main.AreaListBox.SelectedIndex = main.AreaListBox.FindStringExact("FBO")
+            main.SubcategoryListBox.SelectedIndex = 10
+            main.AreaListBox.SelectedIndex = main.AreaListBox.FindStringExact("Flight Operations")
+            Assert.AreEqual(9, main.SubcategoryListBox.Items.Count)
+            Assert.AreEqual("Taxi", main.SubcategoryListBox.Text)
+            CollectionAssert.AreEqual({"Taxi|2026|1"}, Texts(main.SummaryListView.Items))
+
+            main.AreaListBox.SelectedIndex = main.AreaListBox.FindStringExact("Maintenance")
+            main.SubcategoryListBox.SelectedIndex = 0
+            config.DatabaseConnection.Execute("UPDATE SafetyArea SET Inactive=True WHERE Name='Maintenance'")
+            Using New ModalAnswerer()
+                main.AreasToolStripMenuItem.PerformClick()
+            End Using
+            Assert.AreEqual("Home Base", main.AreaListBox.Text)
+            StringAssert.StartsWith("01-Jan-2005|Home Base|Hangar|", Texts(main.EventsListView.Items).Single())
+        Finally
+            main.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' S4: a new area typed into the grid's new row (once left blank), a renamed and an
     ''' inactivated area and a new category are saved by OK, a new link is saved by the link
     ''' window, and the main window's lists follow once its menu items have run.
