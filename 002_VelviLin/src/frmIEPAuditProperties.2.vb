@@ -283,6 +283,8 @@ Partial Public Class frmIEPAuditProperties
             CategoryC_RadioButton.Checked = True
         ElseIf mAudit.Severity = cIEPAudit.eSeverity.CategoryD Then
             CategoryD_RadioButton.Checked = True
+        ElseIf mAudit.Severity = cIEPAudit.eSeverity.CategoryE Then
+            CategoryE_RadioButton.Checked = True
         End If
 
         ' No risk is ticked only when both severity and likelihood are Unknown.

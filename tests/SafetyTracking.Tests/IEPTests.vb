@@ -58,7 +58,8 @@ Public Class IEPTests
 
     ''' <summary>
     ''' Job I2: a new audit in an area whose specific the first area does not offer, its leader,
-    ''' risk score and colour, spell check and save; then edited (it keeps its specific) and printed.
+    ''' risk score and colour, spell check and save; then edited (it keeps its specific) and printed;
+    ''' then on the 1 to 10 chart given Category E, which it shows with its score when reopened.
     ''' </summary>
     <Test>
     Public Sub NewAuditIsScoredCheckedSavedEditedAndPrinted()
@@ -93,6 +94,22 @@ Public Class IEPTests
         Dim report As String = Open(Of frmPrintPreview)().C1PrintPreview.Document.ToString()
         StringAssert.Contains("Ann Lead", report)
         StringAssert.Contains("Training has not been completed", report)
+
+        mConfig.RiskHazardChart = eRiskMatrixType.Scale_1_to_10
+        form.Close()
+        mMain.AuditsListView.Items(0).Selected = True
+        mMain.EditAuditToolStripMenuItem.PerformClick()
+        form = Open(Of frmIEPAuditProperties)()
+        form.CategoryE_RadioButton.Checked = True
+        Dim score As String = form.ScoreLabel.Text
+        form.SaveToolStripButton.PerformClick()
+        form.Close()
+        mMain.AuditsListView.Items(0).Selected = True
+        mMain.EditAuditToolStripMenuItem.PerformClick()
+        form = Open(Of frmIEPAuditProperties)()
+        Assert.IsTrue(form.CategoryE_RadioButton.Checked)
+        Assert.AreEqual(score, form.ScoreLabel.Text)
+        Assert.AreEqual(5, TestSupport.Scalar(mConfig, "SELECT Severity FROM IEPAudit"))
     End Sub
 
     ''' <summary>
