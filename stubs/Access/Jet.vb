@@ -78,9 +78,15 @@ Namespace AccessEngine
             SqliteFunction.RegisterFunction(GetType(JetIsNullFunction))
         End Sub
 
-        ''' <summary>Opens the file; create says the file must not exist yet, otherwise it must.</summary>
+        ''' <summary>
+        ''' Opens the file; create says the file must not exist yet, otherwise it must. A missing
+        ''' folder gets Jet's "not a valid path" message, which the start looks for.
+        ''' </summary>
         Public Sub New(ByVal path As String, ByVal create As Boolean)
             If IO.Path.DirectorySeparatorChar = "/"c Then path = path.Replace("\"c, "/"c)
+            If Not IO.Directory.Exists(IO.Path.GetDirectoryName(IO.Path.GetFullPath(path))) Then
+                Throw New IO.DirectoryNotFoundException("'" & path & "' is not a valid path.  Make sure that the path name is spelled correctly and that you are connected to the server on which the file resides.")
+            End If
             If create AndAlso IO.File.Exists(path) Then Throw New InvalidOperationException("Database already exists.")
             If create Then IO.File.Delete(path & "-journal") ' left by a file deleted mid-transaction, it would roll back into the new one
             If Not create AndAlso Not IO.File.Exists(path) Then Throw New IO.FileNotFoundException("Could not find file '" & path & "'.")

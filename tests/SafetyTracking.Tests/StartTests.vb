@@ -5,7 +5,8 @@ Imports System.Threading
 Public Class StartTests
 
     ''' <summary>
-    ''' Job S1, step by step as modMain joins them: a missing data file is created and opened, the
+    ''' Job S1: the start offers to select another data file when the stored one's folder is gone.
+    ''' Then step by step as modMain joins them: a missing data file is created and opened, the
     ''' anonymous login of a new file succeeds, registration and the licence are refused by the
     ''' service, the file is at version 2, and behind the licence check the main window lists the
     ''' seeded areas.
@@ -14,6 +15,11 @@ Public Class StartTests
     Public Sub StartCreatesTheFileLogsInChecksTheLicenceAndOpensTheMainWindow()
         Dim dbConnection As New ADODB.Connection
         Dim config As New cSystemConfiguration(dbConnection)
+        config.DataFileName = Path.Combine(TestSupport.NewFolder(), "gone", "SST.mdb")
+        Using answerer As New ModalAnswerer("No")
+            Safety_Tracking.modMain.Main()
+            Assert.That(answerer.Shown, Has.Some.Contains("is not a valid path.").And.Contains("Do you want to select another file?"))
+        End Using
         config.DataFileName = Path.Combine(TestSupport.NewFolder(), "SST.mdb")
         config.LicenseID = "0"
         Assert.IsFalse(File.Exists(config.DataFileName))
