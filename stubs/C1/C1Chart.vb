@@ -1,6 +1,7 @@
 ' Stand-in for ComponentOne C1Chart: holds the chart groups, data series, axes and labels the code
 ' sets and draws them plainly (group 0 as bars unless its ChartType is XYPlot, group 1 as lines)
 ' with axis titles, value labels, data labels and a legend. The designer's PropBag is only kept.
+' Like the real control it redraws whenever the code changes its series, data, axes or labels.
 Imports System.Drawing
 Imports System.Drawing.Drawing2D
 Imports System.Windows.Forms
@@ -54,11 +55,13 @@ Namespace C1.Win.C1Chart
 
     Public Class ChartDataArray
         Friend ReadOnly Values As New List(Of Object)
+        Friend Chart As C1Chart
         Public Property DataType As Type
 
         Public Sub Add(ByVal value As Object)
             If DataType IsNot Nothing AndAlso value IsNot Nothing AndAlso TypeOf value Is IConvertible Then value = Convert.ChangeType(value, DataType)
             Values.Add(value)
+            Chart?.Invalidate()
         End Sub
 
         Default Public Property Item(ByVal index As Integer) As Object
@@ -67,6 +70,7 @@ Namespace C1.Win.C1Chart
             End Get
             Set(ByVal value As Object)
                 Values(index) = value
+                Chart?.Invalidate()
             End Set
         End Property
 
@@ -117,15 +121,19 @@ Namespace C1.Win.C1Chart
     Public Class ChartDataSeriesCollection
         Implements IEnumerable(Of ChartDataSeries)
         Friend ReadOnly List As New List(Of ChartDataSeries)
+        Friend Chart As C1Chart
 
         Public Function AddNewSeries() As ChartDataSeries
             Dim s As New ChartDataSeries()
+            s.X.Chart = Chart : s.Y.Chart = Chart
             List.Add(s)
+            Chart?.Invalidate()
             Return s
         End Function
 
         Public Sub Clear()
             List.Clear()
+            Chart?.Invalidate()
         End Sub
 
         Public Function GetEnumerator() As IEnumerator(Of ChartDataSeries) Implements IEnumerable(Of ChartDataSeries).GetEnumerator
@@ -158,13 +166,16 @@ Namespace C1.Win.C1Chart
 
     Public Class ValueLabelsCollection
         Friend ReadOnly List As New List(Of KeyValuePair(Of Double, String))
+        Friend Chart As C1Chart
 
         Public Sub Add(ByVal value As Object, ByVal text As String)
             List.Add(New KeyValuePair(Of Double, String)(C1Chart.ToNumber(value), text))
+            Chart?.Invalidate()
         End Sub
 
         Public Sub Clear()
             List.Clear()
+            Chart?.Invalidate()
         End Sub
     End Class
 
@@ -186,6 +197,7 @@ Namespace C1.Win.C1Chart
         Friend Sub New(ByVal chart As C1Chart, ByVal kind As Integer)
             mChart = chart
             mKind = kind
+            ValueLabels.Chart = chart
         End Sub
 
         Public Sub SetMinMax(ByVal min As Object, ByVal max As Object)
@@ -200,6 +212,7 @@ Namespace C1.Win.C1Chart
             Set(ByVal value As Double)
                 mMin = value
                 mAutoMin = False
+                mChart.Invalidate()
             End Set
         End Property
 
@@ -210,6 +223,7 @@ Namespace C1.Win.C1Chart
             Set(ByVal value As Double)
                 mMax = value
                 mAutoMax = False
+                mChart.Invalidate()
             End Set
         End Property
 
@@ -221,6 +235,7 @@ Namespace C1.Win.C1Chart
             Set(ByVal value As Boolean)
                 If mAutoMax AndAlso Not value Then mMax = AutoRange().Item2
                 mAutoMax = value
+                mChart.Invalidate()
             End Set
         End Property
 
@@ -279,6 +294,9 @@ Namespace C1.Win.C1Chart
 
         Public Sub New()
             ChartArea = New ChartAreaDef(Me)
+            For Each g As ChartGroup In ChartGroups.Groups
+                g.ChartData.SeriesList.Chart = Me
+            Next
             DoubleBuffered = True
             ResizeRedraw = True
         End Sub
