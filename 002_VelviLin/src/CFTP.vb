@@ -124,7 +124,7 @@ Public Class cFTP
         ' REM Setups:
         ' REM =================================================================================
         Dim ftpStringURI As String
-        Dim ioWrite As New IO.FileStream(LocalFileName, IO.FileMode.Create)
+        Dim ioWrite As IO.FileStream = Nothing
         Dim reqFileDownloadRequest As System.Net.FtpWebRequest
         Dim ftpResponseStream As System.Net.FtpWebResponse
 
@@ -149,6 +149,7 @@ Public Class cFTP
             ftpResponseStream = reqFileDownloadRequest.GetResponse()
             ' REM and then collect and hold what does get returned
             ftpStream = ftpResponseStream.GetResponseStream()
+            ioWrite = New IO.FileStream(LocalFileName, IO.FileMode.Create)
             ' REM get the data values for the size of file
             Dim cl As Long = ftpResponseStream.ContentLength
             Dim bSize As Integer = 2048
@@ -169,9 +170,14 @@ Public Class cFTP
 
             If Not QuietMode Then MsgBox(ex.Message)
             Try
-                ioWrite.Close()
+                If Not IsNothing(ftpStream) Then ftpStream.Close()
+                If Not IsNothing(ftpResponseStream) Then ftpResponseStream.Close()
+            Catch
+            End Try
+            Try
+                If Not IsNothing(ioWrite) Then ioWrite.Close()
             Catch exx As Exception
-                If Not QuietMode Then MsgBox(ex.Message)
+                If Not QuietMode Then MsgBox(exx.Message)
             End Try
             GoTo Err_Exit
         End Try
@@ -206,9 +212,10 @@ Err_Exit:
         Dim intReadBytes As Integer
         Dim bytBuffer(intBufferSize - 1) As Byte
         Dim objFileStream As IO.FileStream = freader.OpenRead
+        Dim objStream As IO.Stream = Nothing
         Try
             ' REM Create our outbound Stream type
-            Dim objStream As IO.Stream = reqFtpUploadRequest.GetRequestStream()
+            objStream = reqFtpUploadRequest.GetRequestStream()
             ' REM Read the file contents
             intReadBytes = objFileStream.Read(bytBuffer, 0, intBufferSize)
             While intReadBytes <> 0
@@ -229,6 +236,10 @@ Err_Exit:
                 objFileStream.Dispose()
             Catch exx As Exception
             End Try
+            Try
+                If Not IsNothing(objStream) Then objStream.Close()
+            Catch
+            End Try
             If Not QuietMode Then MessageBox.Show(ex.Message, "Upload Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             UploadBinaryFile = False
         End Try
@@ -248,7 +259,7 @@ Err_Exit:
         ' REM Setups:
         ' REM =================================================================================
         Dim ftpStringURI As String
-        Dim ioWrite As New IO.FileStream(LocalFileName, IO.FileMode.Create)
+        Dim ioWrite As IO.FileStream = Nothing
         Dim reqFileDownloadRequest As System.Net.FtpWebRequest
         Dim ftpResponseStream As System.Net.FtpWebResponse
 
@@ -273,6 +284,7 @@ Err_Exit:
             ftpResponseStream = reqFileDownloadRequest.GetResponse()
             ' REM and then collect and hold what does get returned
             ftpStream = ftpResponseStream.GetResponseStream()
+            ioWrite = New IO.FileStream(LocalFileName, IO.FileMode.Create)
             ' REM get the data values for the size of file
             Dim cl As Long = ftpResponseStream.ContentLength
             Dim bSize As Integer = 2048
@@ -292,9 +304,9 @@ Err_Exit:
         Catch ex As Exception
             MsgBox(ex.Message)
             Try
-                ioWrite.Close()
+                If Not IsNothing(ioWrite) Then ioWrite.Close()
             Catch exx As Exception
-                MsgBox(ex.Message)
+                MsgBox(exx.Message)
             End Try
             GoTo Err_Exit
         End Try
