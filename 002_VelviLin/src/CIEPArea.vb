@@ -29,6 +29,7 @@ Public Class cIEPArea
             ReadFromDatabase = ReadStatus.ReadFailed
             MsgBox(ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "dcIEPArea.ReadFromDatabase(name)")
         End Try
+        If (rsArea.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rsArea.Close()
         rsArea = Nothing
 
         Me.HasChanged = False

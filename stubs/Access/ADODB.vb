@@ -32,6 +32,11 @@ Namespace ADODB
         adParamInput = 1
     End Enum
 
+    Public Enum ObjectStateEnum
+        adStateClosed = 0
+        adStateOpen = 1
+    End Enum
+
     Public Class Connection
         Private mConnectionString As String = ""
         Private mDb As JetDb
@@ -129,6 +134,13 @@ Namespace ADODB
             mRes = Nothing
             mEdit = Nothing
         End Sub
+
+        ''' <summary>1 (adStateOpen) when open, 0 when closed.</summary>
+        Public ReadOnly Property State() As Integer
+            Get
+                Return If(mRes Is Nothing, ObjectStateEnum.adStateClosed, ObjectStateEnum.adStateOpen)
+            End Get
+        End Property
 
         Public ReadOnly Property EOF() As Boolean
             Get
