@@ -124,6 +124,7 @@ Public Class cRiskCriteriaCollection
       ReadFromDatabase = True
       rsRiskCriteria.Close()
     Catch exErr As Exception
+      If rsRiskCriteria.State = ADODB.ObjectStateEnum.adStateOpen Then rsRiskCriteria.Close()
       MsgBox(exErr.Message)
     End Try
     rsRiskCriteria = Nothing
