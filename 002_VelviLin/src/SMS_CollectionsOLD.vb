@@ -359,13 +359,13 @@ Public Class cSecurityFeatureCollection
             Next value
         Catch exp As Exception
             ' After the message the loop does not resume, and the result is False. HasChanged
-            ' below is cleared whether or not all saves succeeded.
+            ' below is cleared only when every save succeeded.
             MsgBox(exp.Message)
             stat = False
         End Try
 
         '   Set Change status values
-        HasChanged = False
+        If stat Then HasChanged = False
 
         'Return status of save
         Return stat
@@ -401,6 +401,7 @@ Public Class cSecurityFeatureCollection
             dbRS.Close()
         Catch exp As Exception
             MsgBox(exp.Message)
+            If (dbRS.State And ObjectStateEnum.adStateOpen) <> 0 Then dbRS.Close()
         End Try
 
         dbRS = Nothing
@@ -505,22 +506,26 @@ Public Class cSecurityGroupAccess
     ''' or group has its new ID copied into SecurityFeatureID and SecurityGroupID first. Only
     ''' the link row's status is returned; the other two statuses are used only to decide
     ''' whether to copy the ID. mSecurityFeature and mSecurityGroup are filled only by the
-    ''' SecurityFeature and SecurityGroup property getters, so both must have been read before
-    ''' this is called.
+    ''' SecurityFeature and SecurityGroup property getters; a feature or group that was never
+    ''' read is not saved here.
     ''' </summary>
     Public Overloads Function SaveToDatabase() As SaveStatus
         Dim status As SaveStatus
 
         '   Save Security Feature Record
-        status = mSecurityFeature.SaveToDatabase
-        If status = SaveStatus.NewRecordSave Then
-            SecurityFeatureID = mSecurityFeature.SecurityFeatureID
+        If Not IsNothing(mSecurityFeature) Then
+            status = mSecurityFeature.SaveToDatabase
+            If status = SaveStatus.NewRecordSave Then
+                SecurityFeatureID = mSecurityFeature.SecurityFeatureID
+            End If
         End If
 
         '   Save Security Group Record
-        status = mSecurityGroup.SaveToDatabase
-        If status = SaveStatus.NewRecordSave Then
-            SecurityGroupID = mSecurityGroup.SecurityGroupID
+        If Not IsNothing(mSecurityGroup) Then
+            status = mSecurityGroup.SaveToDatabase
+            If status = SaveStatus.NewRecordSave Then
+                SecurityGroupID = mSecurityGroup.SecurityGroupID
+            End If
         End If
 
         '   Save Security Group Access Record
@@ -739,7 +744,7 @@ Public Class cSecurityGroupAccessCollection
         End Try
 
         '   Set Change status values
-        HasChanged = False
+        If stat Then HasChanged = False
 
         'Return status of save
         Return stat
@@ -775,6 +780,7 @@ Public Class cSecurityGroupAccessCollection
             dbRS.Close()
         Catch exp As Exception
             MsgBox(exp.Message)
+            If (dbRS.State And ObjectStateEnum.adStateOpen) <> 0 Then dbRS.Close()
         End Try
 
         dbRS = Nothing
@@ -811,6 +817,7 @@ Public Class cSecurityGroupAccessCollection
             dbRS.Close()
         Catch exp As Exception
             MsgBox(exp.Message)
+            If (dbRS.State And ObjectStateEnum.adStateOpen) <> 0 Then dbRS.Close()
         End Try
 
         dbRS = Nothing
