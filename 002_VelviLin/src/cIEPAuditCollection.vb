@@ -131,8 +131,8 @@ Public Class cIEPAuditCollection
             anError = False
         End Try
 
-        'Everything has been saved (even if it didn't work)
-        HasChanged = False
+        'Everything has been saved (only cleared when it worked)
+        If anError Then HasChanged = False
         Return anError
     End Function
 
