@@ -101,8 +101,8 @@ Public Class cRiskAreaCollection
       MsgBox(ex.Message)
       mRes = False
     End Try
-    ' Cleared even when a save failed.
-    HasChanged = False
+    ' Cleared only when every save succeeded.
+    If mRes Then HasChanged = False
     Return mRes
   End Function
 
@@ -145,6 +145,7 @@ Public Class cRiskAreaCollection
       mRs.Close()
 
     Catch ex As Exception
+      If mRs.State <> ObjectStateEnum.adStateClosed Then mRs.Close()
       MsgBox(ex.Message)
     End Try
     mRs = Nothing
