@@ -97,8 +97,8 @@ Public Class cRiskAreaCollectionOLD
             MsgBox(ex.Message)
             mRes = False
         End Try
-        ' Cleared even when a save failed.
-        HasChanged = False
+        ' Cleared only when every save succeeded.
+        If mRes Then HasChanged = False
         Return mRes
     End Function
 
@@ -143,6 +143,7 @@ Public Class cRiskAreaCollectionOLD
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
+        If (mRs.State And ObjectStateEnum.adStateOpen) <> 0 Then mRs.Close()
         mRs = Nothing
         ' Loading is not counted as a change.
         HasChanged = False
