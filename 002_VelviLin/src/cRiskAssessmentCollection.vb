@@ -2,6 +2,7 @@ Option Strict On
 Option Explicit On
 
 Imports ADODB
+Imports System.Globalization
 Imports VB = Microsoft.VisualBasic
 ''' <summary>
 ''' A collection of cRiskAssessment objects.
@@ -236,8 +237,8 @@ Public Class cRiskAssessmentCollection
             blnAns = False
         End Try
 
-        ' The flag is cleared even when a save failed.
-        Me.HasChanged = False
+        ' The flag is cleared only when every save succeeded.
+        If blnAns Then Me.HasChanged = False
         Return blnAns
     End Function
 
@@ -282,6 +283,8 @@ Public Class cRiskAssessmentCollection
             rst.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If (rst.State And CInt(ObjectStateEnum.adStateOpen)) <> 0 Then rst.Close()
         End Try
         rst = Nothing
         ' Loaded rows are not unsaved edits, so the flag is cleared on success and on failure.
@@ -329,6 +332,8 @@ Public Class cRiskAssessmentCollection
             rst.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
+        Finally
+            If (rst.State And CInt(ObjectStateEnum.adStateOpen)) <> 0 Then rst.Close()
         End Try
         rst = Nothing
         Me.HasChanged = False
@@ -396,7 +401,7 @@ Public Class cRiskAssessmentCollection
         If NumberOfDaysToReturn > 0 Then
             ' With 7 days, the filter keeps rows whose UserDate1 is no earlier than the current
             ' date and time minus 7 days, including the time of day.
-            strSQL = strSQL & " AND RiskAssessment.UserDate1 >= DateAdd('d',-" & NumberOfDaysToReturn & ",#" & Now & "#)" & vbNewLine
+            strSQL = strSQL & " AND RiskAssessment.UserDate1 >= DateAdd('d',-" & NumberOfDaysToReturn & ",#" & Now.ToString("MM/dd/yyyy HH:mm:ss", CultureInfo.InvariantCulture) & "#)" & vbNewLine
         End If
         ' Newest UserDate1 comes first, and rows with the same date are ordered by Description.
         strSQL = strSQL & "ORDER BY UserDate1 DESC, Description" & vbNewLine
@@ -468,8 +473,8 @@ Public Class cRiskAssessmentCollection
         End If
         ' Both bounds are inclusive. An endDate at midnight excludes rows later on that same day,
         ' so a row at 10:00 that day is left out.
-        strSQL = strSQL & "AND (RiskAssessment.UserDate1 >= #" & startDate & "#)" & vbNewLine
-        strSQL = strSQL & "AND (RiskAssessment.UserDate1 <= #" & endDate & "#)" & vbNewLine
+        strSQL = strSQL & "AND (RiskAssessment.UserDate1 >= #" & startDate.ToString("MM/dd/yyyy HH:mm:ss", CultureInfo.InvariantCulture) & "#)" & vbNewLine
+        strSQL = strSQL & "AND (RiskAssessment.UserDate1 <= #" & endDate.ToString("MM/dd/yyyy HH:mm:ss", CultureInfo.InvariantCulture) & "#)" & vbNewLine
         strSQL = strSQL & "ORDER BY UserDate1 DESC, Description" & vbNewLine
 
         SqlSELRiskAssessmentSearch = strSQL
