@@ -141,8 +141,8 @@ Public Class cRiskAssessmentDetailCollection
             res = False
         End Try
 
-        ' Cleared even when a line failed to save.
-        HasChanged = False
+        ' Cleared only when every line was saved.
+        If res Then HasChanged = False
 
         Return res
     End Function
@@ -203,6 +203,7 @@ Public Class cRiskAssessmentDetailCollection
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            If rsData.State <> ObjectStateEnum.adStateClosed Then rsData.Close()
         End Try
         rsData = Nothing
 
