@@ -128,8 +128,8 @@ Public Class cSecurityGroupCollection : Inherits CollectionBase
 
         End Try
 
-        ' Cleared even when a save failed.
-        HasChanged = False
+        ' Cleared only when every save succeeded.
+        If Result Then HasChanged = False
 
         Return Result
 
@@ -169,6 +169,7 @@ Public Class cSecurityGroupCollection : Inherits CollectionBase
         Catch ex As Exception
 
             MsgBox(ex.Message)
+            If (rs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rs.Close()
 
         End Try
 
@@ -524,6 +525,7 @@ Public Class cSecurityGroupMembershipCollection : Inherits CollectionBase
         Catch ex As Exception
 
             MsgBox(ex.Message)
+            If (rs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rs.Close()
 
         End Try
 
@@ -564,6 +566,7 @@ Public Class cSecurityGroupMembershipCollection : Inherits CollectionBase
         Catch ex As Exception
 
             MsgBox(ex.Message)
+            If (rs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rs.Close()
 
         End Try
 
