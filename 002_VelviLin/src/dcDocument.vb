@@ -120,8 +120,8 @@ Public Class dcDocument
                         If cancelUpdate Then
                             .Close()
                             SaveToDatabase = SaveStatus.SaveCanceled
-                            ' Exit Try skips the field writes but still reaches the HasChanged
-                            ' reset below.
+                            ' Exit Try skips the field writes; HasChanged stays set so the
+                            ' edits are kept.
                             Exit Try
                         End If
                     End If
@@ -165,10 +165,16 @@ Public Class dcDocument
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "dcDocument.SaveToDatabase")
             SaveToDatabase = SaveStatus.SaveFailed
+            If documentRS.State <> ObjectStateEnum.adStateClosed Then
+                If documentRS.EditMode <> EditModeEnum.adEditNone Then documentRS.CancelUpdate()
+                documentRS.Close()
+            End If
         End Try
-        ' HasChanged is cleared on every path, including failed and canceled saves, so a later
-        ' call saves nothing until a property changes again.
-        HasChanged = False
+        ' HasChanged is cleared only after a completed save; failed and canceled saves keep it
+        ' set so a later call tries again.
+        If SaveToDatabase <> SaveStatus.SaveFailed AndAlso SaveToDatabase <> SaveStatus.SaveCanceled Then
+            HasChanged = False
+        End If
         documentRS = Nothing
     End Function
 

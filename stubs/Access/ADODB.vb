@@ -37,6 +37,12 @@ Namespace ADODB
         adStateOpen = 1
     End Enum
 
+    Public Enum EditModeEnum
+        adEditNone = 0
+        adEditInProgress = 1
+        adEditAdd = 2
+    End Enum
+
     Public Class Connection
         Private mConnectionString As String = ""
         Private mDb As JetDb
@@ -139,6 +145,14 @@ Namespace ADODB
         Public ReadOnly Property State() As Integer
             Get
                 Return If(mRes Is Nothing, ObjectStateEnum.adStateClosed, ObjectStateEnum.adStateOpen)
+            End Get
+        End Property
+
+        ''' <summary>Whether a row added by AddNew or field changes are pending.</summary>
+        Public ReadOnly Property EditMode() As EditModeEnum
+            Get
+                If mNew Then Return EditModeEnum.adEditAdd
+                Return If(mEdit Is Nothing, EditModeEnum.adEditNone, EditModeEnum.adEditInProgress)
             End Get
         End Property
 
