@@ -97,10 +97,14 @@ Public Class dcIEPArea
         Catch excError As Exception
             MsgBox(excError.Message, MsgBoxStyle.Critical, "dcIEPArea.SaveToDatabase")
             SaveToDatabase = SaveStatus.SaveFailed
+            If IEPAreaRS.State = ADODB.ObjectStateEnum.adStateOpen Then
+                If IEPAreaRS.EditMode <> ADODB.EditModeEnum.adEditNone Then IEPAreaRS.CancelUpdate()
+                IEPAreaRS.Close()
+            End If
         End Try
-        ' This is cleared whether the save succeeded or failed. Until a field changes again,
+        ' This is cleared only when the save did not fail. Until a field changes again,
         ' further saves return NoChangesNothingSaved.
-        HasChanged = False
+        If SaveToDatabase <> SaveStatus.SaveFailed Then HasChanged = False
         IEPAreaRS = Nothing
     End Function
     Public Function DeleteFromDatabase() As Boolean
@@ -122,6 +126,7 @@ Public Class dcIEPArea
         Catch excError As Exception
             MsgBox(excError.Message)
             DeleteFromDatabase = False
+            If IEPAreaRS.State = ADODB.ObjectStateEnum.adStateOpen Then IEPAreaRS.Close()
         End Try
         HasChanged = False
         IEPAreaRS = Nothing
@@ -201,8 +206,13 @@ Public Class dcIEPArea
     Public Property Inactive() As Boolean
         Get
             ' If this field has never been set or loaded and the record has a stored ID, the whole
-            ' record is read first. That read replaces all three fields and clears HasChanged.
-            If mInactive.Source = cDBStatusBase.eSource.Initial And mIEPAreaID.Value > 0 Then ReadFromDatabase(mIEPAreaID.Value)
+            ' record is read first. A Name that was already set is kept and still counts as a change.
+            If mInactive.Source = cDBStatusBase.eSource.Initial And mIEPAreaID.Value > 0 Then
+                Dim pendingName As String = mName.Value
+                Dim keepName As Boolean = mName.Source <> cDBStatusBase.eSource.Initial
+                ReadFromDatabase(mIEPAreaID.Value)
+                If keepName Then Me.Name = pendingName
+            End If
             Inactive = mInactive.Value
         End Get
         Set(ByVal value As Boolean)
@@ -223,7 +233,12 @@ Public Class dcIEPArea
     End Property
     Public Property Name() As String
         Get
-            If mName.Source = cDBStatusBase.eSource.Initial And mIEPAreaID.Value > 0 Then ReadFromDatabase(mIEPAreaID.Value)
+            If mName.Source = cDBStatusBase.eSource.Initial And mIEPAreaID.Value > 0 Then
+                Dim pendingInactive As Boolean = mInactive.Value
+                Dim keepInactive As Boolean = mInactive.Source <> cDBStatusBase.eSource.Initial
+                ReadFromDatabase(mIEPAreaID.Value)
+                If keepInactive Then Me.Inactive = pendingInactive
+            End If
             Name = mName.Value
         End Get
         Set(ByVal value As String)
