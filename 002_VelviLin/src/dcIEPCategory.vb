@@ -103,12 +103,12 @@ Public Class dcIEPCategory
             mIEPCategoryID.Value(myNow) = rs.Fields("IEPCategoryID").Value
             rs.Close()
         Catch ex As Exception
+            CloseRecordset(rs)
             MsgBox(ex.Message, MsgBoxStyle.Critical, "dcIEPCategory.SaveToDatabase")
             rtnVal = SaveStatus.SaveFailed
         End Try
-        ' This runs even after a failed save, so a retry returns NoChangesNothingSaved unless a
-        ' field is edited again.
-        HasChanged = False
+        ' A failed save keeps HasChanged, so a retry saves the same edits again.
+        If rtnVal <> SaveStatus.SaveFailed Then HasChanged = False
         rs = Nothing
         SaveToDatabase = rtnVal
     End Function
@@ -130,12 +130,23 @@ Public Class dcIEPCategory
             End If
             rs.Close()
         Catch ex As Exception
+            CloseRecordset(rs)
             MsgBox(ex.Message)
             DeleteFromDatabase = False
         End Try
         HasChanged = False
         rs = Nothing
     End Function
+
+    Private Sub CloseRecordset(ByVal rs As ADODB.Recordset)
+        Try
+            If rs.State = ObjectStateEnum.adStateOpen Then
+                If rs.EditMode <> EditModeEnum.adEditNone Then rs.CancelUpdate()
+                rs.Close()
+            End If
+        Catch
+        End Try
+    End Sub
 
     ''' <summary>
     ''' Reads only the current row and neither moves nor closes the recordset, which stays with the
