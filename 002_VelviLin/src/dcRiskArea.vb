@@ -149,10 +149,9 @@ Public Class dcRiskArea
                .Fields("Bracket3Value").Value = mBracket3Value.Value
                .Fields("Bracket4Value").Value = mBracket4Value.Value
                .Fields("DescriptionLabel").Value = mDescriptionLabel.Value
-               ' Inactive and the UserText labels are read through the public getters. If one of
-               ' them is still in its initial state and the key is positive, the getter triggers
-               ' ReadFromDatabase in the middle of this save.
-               If Me.Inactive Then
+               ' Inactive and the UserText labels are read from the value objects, so no lazy
+               ' load runs ReadFromDatabase in the middle of this save.
+               If mInactive.Value Then
                   .Fields("Inactive").Value = True
                Else
                   .Fields("Inactive").Value = False
@@ -162,22 +161,22 @@ Public Class dcRiskArea
                ' A blank or whitespace-only label is stored as NULL, and any other label is stored
                ' trimmed. For example, "  Ref " is saved as "Ref", and "   " is saved as NULL,
                ' which reads back as "".
-               If Trim(Me.UserText1Label) = "" Then
+               If Trim(mUserText1Label.Value) = "" Then
                   .Fields("UserText1Label").Value = System.DBNull.Value
                Else
                   .Fields("UserText1Label").Value = Trim(mUserText1Label.Value)
                End If
-               If Trim(Me.UserText2Label) = "" Then
+               If Trim(mUserText2Label.Value) = "" Then
                   .Fields("UserText2Label").Value = System.DBNull.Value
                Else
                   .Fields("UserText2Label").Value = Trim(mUserText2Label.Value)
                End If
-               If Trim(Me.UserText3Label) = "" Then
+               If Trim(mUserText3Label.Value) = "" Then
                   .Fields("UserText3Label").Value = System.DBNull.Value
                Else
                   .Fields("UserText3Label").Value = Trim(mUserText3Label.Value)
                End If
-               If Trim(Me.UserText4Label) = "" Then
+               If Trim(mUserText4Label.Value) = "" Then
                   .Fields("UserText4Label").Value = System.DBNull.Value
                Else
                   .Fields("UserText4Label").Value = Trim(mUserText4Label.Value)
@@ -209,12 +208,16 @@ Public Class dcRiskArea
                .Close()
             End With
          Catch ex As Exception
-            ' After a failed save the status is SaveFailed, but the changed flag is still cleared
-            ' below. Another call returns NoChangesNothingSaved unless a property changes again.
+            ' After a failed save the status is SaveFailed and the changed flag stays set, so
+            ' another call tries the save again.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "dcRiskArea.SaveToDatabase")
             SaveToDatabase = SaveStatus.SaveFailed
+            If rs.State = ADODB.ObjectStateEnum.adStateOpen Then
+               If rs.EditMode <> ADODB.EditModeEnum.adEditNone Then rs.CancelUpdate()
+               rs.Close()
+            End If
          End Try
-         Me.HasChanged = False
+         If SaveToDatabase <> SaveStatus.SaveFailed Then Me.HasChanged = False
          rs = Nothing
       End If
    End Function
