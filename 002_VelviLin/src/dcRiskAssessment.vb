@@ -281,8 +281,12 @@ Public Class dcRiskAssessment
         Catch ex
             MsgBox(ex.Message, MsgBoxStyle.Critical, "dcRiskAssessment.SaveToDatabase")
             SaveToDatabase = SaveStatus.SaveFailed
+            If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                If rs.EditMode <> ADODB.EditModeEnum.adEditNone Then rs.CancelUpdate()
+                rs.Close()
+            End If
         End Try
-        HasChanged = False
+        If SaveToDatabase <> SaveStatus.SaveFailed Then HasChanged = False
         rs = Nothing
 
     End Function
@@ -330,6 +334,7 @@ Public Class dcRiskAssessment
             ' return False.
             MsgBox(ex.Message)
             DeleteFromDatabase = False
+            If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
         End Try
         HasChanged = False
         rs = Nothing
