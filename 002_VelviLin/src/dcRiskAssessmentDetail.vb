@@ -159,9 +159,13 @@ Public Class dcRiskAssessmentDetail
         Catch ex
             MsgBox(ex.Message, MsgBoxStyle.Critical, "dcRiskAssessmentDetail.SaveToDatabase")
             status = SaveStatus.SaveFailed
+            If (rs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
+                If rs.EditMode <> ADODB.EditModeEnum.adEditNone Then rs.CancelUpdate()
+                rs.Close()
+            End If
         End Try
         ' changes saved to database.  Reset the has changed property.
-        HasChanged = False
+        If status <> SaveStatus.SaveFailed Then HasChanged = False
 
         rs = Nothing
         Return status
