@@ -121,11 +121,18 @@ Public Class dcRiskCategory
         Catch excep As Exception
             MsgBox(excep.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "dcRiskCategory.SaveToDatabase")
             SaveToDatabase = SaveStatus.SaveFailed
+            Try
+                If RiskCategoryRS.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                    If RiskCategoryRS.EditMode <> ADODB.EditModeEnum.adEditNone Then RiskCategoryRS.CancelUpdate()
+                    RiskCategoryRS.Close()
+                End If
+            Catch
+            End Try
         End Try
 
-        ' Runs after both success and failure, so a failed save also clears the flag and raises
-        ' ClassDataChanged.
-        HasChanged = False
+        ' Runs only after a successful save, so a failed save keeps the flag and the edits stay
+        ' pending.
+        If SaveToDatabase <> SaveStatus.SaveFailed Then HasChanged = False
         RiskCategoryRS = Nothing
     End Function
 
