@@ -127,8 +127,8 @@ Public Class dcRiskCriteria
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "dcRiskCriteria.SaveToDatabase")
                 SaveToDatabase = SaveStatus.SaveFailed
             End Try
-            ' This runs after a failed save as well, so the flag is False whatever the outcome.
-            Me.HasChanged = False 'NOTE: This must be done last so the can read data to test for changes.
+            ' This is skipped after a failed save, so the edits remain marked as changed.
+            If SaveToDatabase <> SaveStatus.SaveFailed Then Me.HasChanged = False 'NOTE: This must be done last so the can read data to test for changes.
             dbRecSet = Nothing
         End If
     End Function
@@ -369,8 +369,8 @@ Public Class dcRiskCriteria
             End If
         End Set
     End Property
-    Friend WriteOnly Property Weight(ByVal TimeReadFromDB As Date) As Long
-        Set(ByVal Value As Long)
+    Friend WriteOnly Property Weight(ByVal TimeReadFromDB As Date) As Single
+        Set(ByVal Value As Single)
             If mWeight.Value <> Value Then
                 mWeight.Value = Value
                 HasChanged = True
