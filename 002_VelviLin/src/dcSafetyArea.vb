@@ -99,7 +99,9 @@ Public Class dcSafetyArea
                 returnStatus = SaveStatus.ExistingRecordSave
             End If
 
-            dbsafetyAreaRS.Fields("SafetyAreaID").Value = mSafetyAreaID.Value
+            If mSafetyAreaID.Value <> NEW_RECORD Then
+                dbsafetyAreaRS.Fields("SafetyAreaID").Value = mSafetyAreaID.Value
+            End If
 
             If mInactive.Value = True Then
                 dbsafetyAreaRS.Fields("Inactive").Value = True
@@ -123,10 +125,14 @@ Public Class dcSafetyArea
         Catch ex As System.Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "dcSafetyArea.SaveToDatabase")
             returnStatus = SaveStatus.SaveFailed
+            If (dbsafetyAreaRS.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
+                If dbsafetyAreaRS.EditMode <> ADODB.EditModeEnum.adEditNone Then dbsafetyAreaRS.CancelUpdate()
+                dbsafetyAreaRS.Close()
+            End If
         End Try
-        ' This is cleared after failure as well as success. Until a property changes again,
+        ' This is cleared only after a successful save. Until a property changes again,
         ' another call returns NoChangesNothingSaved.
-        Me.HasChanged = False
+        If returnStatus <> SaveStatus.SaveFailed Then Me.HasChanged = False
         dbsafetyAreaRS = Nothing
         SaveToDatabase = returnStatus
     End Function
