@@ -92,21 +92,26 @@ Public Class dcSafetyAreaOLD
             If mSafetyAreaID = NEW_RECORD Then dbAreaRS.AddNew()
 
             If Not dbAreaRS.EOF Then
-                dbAreaRS.Fields("SafetyAreaID").Value = mSafetyAreaID
+                If mSafetyAreaID <> NEW_RECORD Then dbAreaRS.Fields("SafetyAreaID").Value = mSafetyAreaID
                 dbAreaRS.Fields("Name").Value = mName
 
             Else
             End If
             dbAreaRS.Update()
+            If mSafetyAreaID = NEW_RECORD Then mSafetyAreaID = CLng(dbAreaRS.Fields("SafetyAreaID").Value)
             SaveToDatabase = True
             dbAreaRS.Close()
+            ' This is cleared only after success.
+            Me.HasChanged = False
 
         Catch ex As System.Exception
             MsgBox(ex.Message)
             SaveToDatabase = False
+            If dbAreaRS.State = ADODB.ObjectStateEnum.adStateOpen Then
+                If dbAreaRS.EditMode <> ADODB.EditModeEnum.adEditNone Then dbAreaRS.CancelUpdate()
+                dbAreaRS.Close()
+            End If
         End Try
-        ' This is cleared after success or failure.
-        Me.HasChanged = False
         dbAreaRS = Nothing
 
     End Function
