@@ -100,15 +100,20 @@ Public Class dcSafetyCategory
             Else
             End If
             dbAreaRS.Update()
+            If mSafetyCategoryID = NEW_RECORD Then mSafetyCategoryID = CLng(dbAreaRS.Fields("SafetyCategoryID").Value)
             SaveToDatabase = True
             dbAreaRS.Close()
 
         Catch ex As System.Exception
+            If dbAreaRS.State = ADODB.ObjectStateEnum.adStateOpen Then
+                If dbAreaRS.EditMode <> ADODB.EditModeEnum.adEditNone Then dbAreaRS.CancelUpdate()
+                dbAreaRS.Close()
+            End If
             MsgBox(ex.Message)
             SaveToDatabase = False
         End Try
-        ' This is cleared after success or failure.
-        Me.HasChanged = False
+        ' This is cleared only after success.
+        If SaveToDatabase Then Me.HasChanged = False
         dbAreaRS = Nothing
 
     End Function
