@@ -220,9 +220,9 @@ Public Class dcSafetyEvent
     End Function
     ''' <summary>
     ''' Writes the current values to the row with this object's ID, inserting one when none exists.
-    ''' Returns at once when nothing changed. Every other outcome, including cancel and failure,
-    ''' ends with HasChanged cleared. A repeat call therefore returns NoChangesNothingSaved until a
-    ''' property changes again.
+    ''' Returns at once when nothing changed. A successful save ends with HasChanged cleared, so a
+    ''' repeat call returns NoChangesNothingSaved until a property changes again. A canceled or
+    ''' failed save leaves HasChanged as it was, so the edits can still be saved later.
     ''' </summary>
     Public Function SaveToDatabase() As SaveStatus
         Dim safetyEventRS As New ADODB.Recordset
@@ -543,10 +543,13 @@ Public Class dcSafetyEvent
             ' Failures are shown to the user here and reported as SaveFailed. Nothing is rethrown.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "dcSafetyEvent.SaveToDatabase")
             returnVal = SaveStatus.SaveFailed
+            CloseRecordsetIfOpen(safetyEventRS)
         End Try
 ' Reached by normal completion, by the canceled path through GoTo, and after a caught exception.
 SaveSafetyEventCleanUp:
-        Me.HasChanged = False
+        If returnVal <> SaveStatus.SaveFailed And returnVal <> SaveStatus.SaveCanceled Then
+            Me.HasChanged = False
+        End If
         safetyEventRS = Nothing
         Return returnVal
     End Function
@@ -589,6 +592,7 @@ SaveSafetyEventCleanUp:
         Catch ex As Exception
             MsgBox(ex.Message)
             returnVal = False
+            CloseRecordsetIfOpen(safetyEventRS)
         End Try
 DeleteSafetyEventCleanUp:
         Me.HasChanged = False
@@ -696,8 +700,8 @@ DeleteSafetyEventCleanUp:
                 Else
                     mManualRevisions.Value(dtTimeRead) = ""
                 End If
-                ' These columns go through dbMemoToText instead of CStr, so their text is capped
-                ' at its limit.
+                ' These columns go through dbMemoToText instead of CStr, so their text is read
+                ' in chunks.
                 mOtherWitnesses.Value(dtTimeRead) = dbMemoToText(safetyEventRS.Fields("OtherWitnesses"))
                 mPartiesInvolved.Value(dtTimeRead) = dbMemoToText(safetyEventRS.Fields("PartiesInvolved"))
                 mProbableCause.Value(dtTimeRead) = dbMemoToText(safetyEventRS.Fields("ProbableCause"))
@@ -1536,7 +1540,7 @@ DeleteSafetyEventCleanUp:
         End Set
     End Property
     ''' <summary>
-    ''' Loaded through dbMemoToText, so at most its cap of text is read.
+    ''' Loaded through dbMemoToText, which reads its text in chunks.
     ''' </summary>
     Public Property OtherWitnesses() As String
         Get
@@ -1563,7 +1567,7 @@ DeleteSafetyEventCleanUp:
         End Set
     End Property
     ''' <summary>
-    ''' Loaded through dbMemoToText, so at most its cap of text is read.
+    ''' Loaded through dbMemoToText, which reads its text in chunks.
     ''' </summary>
     Public Property PartiesInvolved() As String
         Get
@@ -1590,7 +1594,7 @@ DeleteSafetyEventCleanUp:
         End Set
     End Property
     ''' <summary>
-    ''' Loaded through dbMemoToText, so at most its cap of text is read.
+    ''' Loaded through dbMemoToText, which reads its text in chunks.
     ''' </summary>
     Public Property ProbableCause() As String
         Get
@@ -1641,7 +1645,7 @@ DeleteSafetyEventCleanUp:
         End Set
     End Property
     ''' <summary>
-    ''' Loaded through dbMemoToText, so at most its cap of text is read.
+    ''' Loaded through dbMemoToText, which reads its text in chunks.
     ''' </summary>
     Public Property ProcedureChange() As String
         Get
@@ -1788,7 +1792,7 @@ DeleteSafetyEventCleanUp:
         End Set
     End Property
     ''' <summary>
-    ''' Loaded through dbMemoToText, so at most its cap of text is read.
+    ''' Loaded through dbMemoToText, which reads its text in chunks.
     ''' </summary>
     Public Property ResolutionAction() As String
         Get
@@ -2033,7 +2037,7 @@ DeleteSafetyEventCleanUp:
         End Set
     End Property
     ''' <summary>
-    ''' Loaded through dbMemoToText, so at most its cap of text is read.
+    ''' Loaded through dbMemoToText, which reads its text in chunks.
     ''' </summary>
     Public Property TrainingRequired() As String
         Get
@@ -2084,7 +2088,7 @@ DeleteSafetyEventCleanUp:
         End Set
     End Property
     ''' <summary>
-    ''' Loaded through dbMemoToText, so at most its cap of text is read.
+    ''' Loaded through dbMemoToText, which reads its text in chunks.
     ''' </summary>
     Public Property WhatHappened() As String
         Get
@@ -2395,9 +2399,21 @@ DeleteSafetyEventCleanUp:
         End If
     End Sub
 
+    Private Sub CloseRecordsetIfOpen(ByVal rs As ADODB.Recordset)
+        If rs Is Nothing OrElse rs.State = ADODB.ObjectStateEnum.adStateClosed Then Return
+        Try
+            If rs.EditMode <> ADODB.EditModeEnum.adEditNone Then rs.CancelUpdate()
+        Catch
+        End Try
+        Try
+            rs.Close()
+        Catch
+        End Try
+    End Sub
+
     ''' <summary>
-    ''' Reads a memo field's text, capped at cannotBeLongerThan. For example, an ActualSize of 20000
-    ''' is cut to 16384, so GetChunk returns only the leading part. An ActualSize of 0 gives ""
+    ''' Reads a memo field's whole text in chunks of at most cannotBeLongerThan. For example, an
+    ''' ActualSize of 20000 is read as 16384 followed by the rest. An ActualSize of 0 gives ""
     ''' without calling GetChunk. GetChunk continues from where the previous call on the same field
     ''' stopped, which is why each field is read only once per row.
     ''' </summary>
@@ -2408,11 +2424,16 @@ DeleteSafetyEventCleanUp:
         If currentLength = 0 Then
             dbMemoToText = ""
         Else
-            If currentLength > cannotBeLongerThan Then
-                currentLength = cannotBeLongerThan
-            End If
-            ' After the cap the count never exceeds 16384, so CInt always fits.
-            dbMemoToText = CStr(fld.GetChunk(CInt(currentLength)))
+            Dim text As New System.Text.StringBuilder
+            Dim chunk As Object
+            Do
+                ' Each request is at most 16384, so CInt always fits.
+                chunk = fld.GetChunk(CInt(cannotBeLongerThan))
+                If chunk Is Nothing OrElse IsDBNull(chunk) Then Exit Do
+                If CStr(chunk) = "" Then Exit Do
+                text.Append(CStr(chunk))
+            Loop
+            dbMemoToText = text.ToString()
         End If
     End Function
 
