@@ -220,7 +220,7 @@ Public Class dcSafetyEventOLD
     ''' <summary>
     ''' Inserts or updates the row for mSafetyEventID. Returns NewRecordSave, ExistingRecordSave,
     ''' NoChangesNothingSaved, SaveCanceled after a declined conflict, or CallFailed after showing
-    ''' the error. On every path except the early return, HasChanged ends False.
+    ''' the error. On every path except the early return and CallFailed, HasChanged ends False.
     ''' </summary>
     Public Function SaveToDatabase() As dcSafetyEventOLD.SaveStatus
         Dim SafetyEventRS As New ADODB.Recordset
@@ -578,10 +578,17 @@ Public Class dcSafetyEventOLD
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "dcSafetyEvent.SaveToDatabase")
             SaveToDatabase = dcSafetyEventOLD.SaveStatus.CallFailed
+            Try
+                If SafetyEventRS.State <> ADODB.ObjectStateEnum.adStateClosed Then
+                    If SafetyEventRS.EditMode <> ADODB.EditModeEnum.adEditNone Then SafetyEventRS.CancelUpdate()
+                    SafetyEventRS.Close()
+                End If
+            Catch
+            End Try
         End Try
 
         ' set current state to unchanged
-        Me.HasChanged = False
+        If Not SaveToDatabase = dcSafetyEventOLD.SaveStatus.CallFailed Then Me.HasChanged = False
 
         '   Done with Recordset
         SafetyEventRS = Nothing
@@ -788,7 +795,7 @@ Public Class dcSafetyEventOLD
 
 
                 ' Memo columns go through dbMemoToText instead of Value. An empty memo loads as
-                ' "", and a longer one is limited to the first 16384 units returned by GetChunk.
+                ' "", and a longer one is read whole, in pieces returned by GetChunk.
                 mWhatHappened(dtTimeNow) = dbMemoToText(SafetyEventRS.Fields("WhatHappened"))    ' text
                 mOtherWitnesses(dtTimeNow) = dbMemoToText(SafetyEventRS.Fields("OtherWitnesses"))    ' text
                 mPartiesInvolved(dtTimeNow) = dbMemoToText(SafetyEventRS.Fields("PartiesInvolved"))    ' text
@@ -947,7 +954,7 @@ Public Class dcSafetyEventOLD
             ' their previous values.
             ReadFromADORecordset = dcSafetyEventOLD.ReadStatus.CallFailed
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "dcSafetyEvent.ReadFromADORecordset")
-            MsgBox(ex.InnerException)
+            If ex.InnerException IsNot Nothing Then MsgBox(ex.InnerException.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "dcSafetyEvent.ReadFromADORecordset")
 
         End Try
 
@@ -959,18 +966,23 @@ Public Class dcSafetyEventOLD
 
 #Region "dbMemoToText() Read a memo field as text"
     ''' <summary>
-    ''' An ActualSize of 0 returns "" without calling GetChunk. Larger sizes are capped at 16384
-    ''' before CInt, so the conversion stays within Integer range. For example, an ActualSize of
-    ''' 20000 asks GetChunk for 16384, and 900 asks for 900.
+    ''' An ActualSize of 0 returns "" without calling GetChunk. Larger memos are read with GetChunk
+    ''' in pieces of at most 16384 until no more text is returned, so the whole memo is kept.
     ''' </summary>
     Public Function dbMemoToText(ByVal fld As ADODB.Field) As String
         Dim lngSize As Long = fld.ActualSize
         If lngSize = 0 Then
             dbMemoToText = ""
         Else
-            ' The cap also bounds how much of a memo ever reaches the instance.
-            If lngSize > 16384 Then lngSize = 16384
-            dbMemoToText = fld.GetChunk(CInt(lngSize))
+            dbMemoToText = ""
+            Do
+                Dim vChunk As Object = fld.GetChunk(16384)
+                If vChunk Is Nothing OrElse IsDBNull(vChunk) Then Exit Do
+                Dim strChunk As String = CStr(vChunk)
+                If strChunk.Length = 0 Then Exit Do
+                dbMemoToText &= strChunk
+                If strChunk.Length < 16384 Then Exit Do
+            Loop
         End If
     End Function
 #End Region
@@ -1027,9 +1039,9 @@ Public Class dcSafetyEventOLD
         Get
             ' On first access to a field whose Source is still Initial, the getter loads the whole
             ' row, but only for a stored key above 0. NEW_RECORD (-1) and 0 skip the read. The
-            ' read replaces every field's value and clears HasChanged. The same pattern applies to
-            ' every getter below.
-            If mSafetyAreaID.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            ' read replaces every field's value and clears HasChanged, so it is also skipped while
+            ' HasChanged is True. The same pattern applies to every getter below.
+            If mSafetyAreaID.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mSafetyAreaID.Value
         End Get
         Set(ByVal value As Long)
@@ -1052,7 +1064,7 @@ Public Class dcSafetyEventOLD
 
     Public Property SafetyCategoryID() As Long
         Get
-            If mSafetyCategoryID.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mSafetyCategoryID.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mSafetyCategoryID.Value
         End Get
         Set(ByVal value As Long)
@@ -1075,7 +1087,7 @@ Public Class dcSafetyEventOLD
 
     Public Property DateOfEvent() As Date
         Get
-            If mDateOfEvent.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mDateOfEvent.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mDateOfEvent.Value
         End Get
         Set(ByVal value As Date)
@@ -1098,7 +1110,7 @@ Public Class dcSafetyEventOLD
 
     Public Property Day() As Boolean
         Get
-            If mDay.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mDay.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mDay.Value
         End Get
         Set(ByVal value As Boolean)
@@ -1121,7 +1133,7 @@ Public Class dcSafetyEventOLD
 
     Public Property Fall() As Boolean
         Get
-            If mFall.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mFall.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mFall.Value
         End Get
         Set(ByVal value As Boolean)
@@ -1148,7 +1160,7 @@ Public Class dcSafetyEventOLD
     ''' </summary>
     Public ReadOnly Property LastUpdated() As Date
         Get
-            If mLastUpdated.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mLastUpdated.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mLastUpdated.Value
         End Get
     End Property
@@ -1165,7 +1177,7 @@ Public Class dcSafetyEventOLD
 
     Public Property LastUpdatedBy() As String
         Get
-            If mLastUpdatedBy.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mLastUpdatedBy.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mLastUpdatedBy.Value
         End Get
         Set(ByVal value As String)
@@ -1190,7 +1202,7 @@ Public Class dcSafetyEventOLD
 
     Public Property Likelihood() As Long
         Get
-            If mLikelihood.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mLikelihood.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mLikelihood.Value
         End Get
         Set(ByVal value As Long)
@@ -1213,7 +1225,7 @@ Public Class dcSafetyEventOLD
 
     Public Property Night() As Boolean
         Get
-            If mNight.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mNight.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mNight.Value
         End Get
         Set(ByVal value As Boolean)
@@ -1236,7 +1248,7 @@ Public Class dcSafetyEventOLD
 
     Public Property Severity() As Long
         Get
-            If mSeverity.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mSeverity.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mSeverity.Value
         End Get
         Set(ByVal value As Long)
@@ -1259,7 +1271,7 @@ Public Class dcSafetyEventOLD
 
     Public Property Spring() As Boolean
         Get
-            If mSpring.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mSpring.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mSpring.Value
         End Get
         Set(ByVal value As Boolean)
@@ -1282,7 +1294,7 @@ Public Class dcSafetyEventOLD
 
     Public Property Summer() As Boolean
         Get
-            If mSummer.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mSummer.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mSummer.Value
         End Get
         Set(ByVal value As Boolean)
@@ -1305,7 +1317,7 @@ Public Class dcSafetyEventOLD
 
     Public Property Winter() As Boolean
         Get
-            If mWinter.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mWinter.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mWinter.Value
         End Get
         Set(ByVal value As Boolean)
@@ -1328,7 +1340,7 @@ Public Class dcSafetyEventOLD
 
     Public Property EventClosed() As Date
         Get
-            If mEventClosed.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mEventClosed.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mEventClosed.Value
         End Get
         Set(ByVal value As Date)
@@ -1351,7 +1363,7 @@ Public Class dcSafetyEventOLD
 
     Public Property EventClosedBy() As String
         Get
-            If mEventClosedBy.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mEventClosedBy.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mEventClosedBy.Value
         End Get
         Set(ByVal value As String)
@@ -1374,7 +1386,7 @@ Public Class dcSafetyEventOLD
 
     Public Property EventReviewedByEmail() As String
         Get
-            If mEventReviewedByEmail.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mEventReviewedByEmail.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mEventReviewedByEmail.Value
         End Get
         Set(ByVal value As String)
@@ -1397,7 +1409,7 @@ Public Class dcSafetyEventOLD
 
     Public Property EventReviewedByName() As String
         Get
-            If mEventReviewedByName.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mEventReviewedByName.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mEventReviewedByName.Value
         End Get
         Set(ByVal value As String)
@@ -1420,7 +1432,7 @@ Public Class dcSafetyEventOLD
 
     Public Property EventReviewedByPhonenumber() As String
         Get
-            If mEventReviewedByPhonenumber.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mEventReviewedByPhonenumber.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mEventReviewedByPhonenumber.Value
         End Get
         Set(ByVal value As String)
@@ -1443,7 +1455,7 @@ Public Class dcSafetyEventOLD
 
     Public Property EventReviewedByTitle() As String
         Get
-            If mEventReviewedByTitle.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mEventReviewedByTitle.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mEventReviewedByTitle.Value
         End Get
         Set(ByVal value As String)
@@ -1466,7 +1478,7 @@ Public Class dcSafetyEventOLD
 
     Public Property EventReviewedDate() As Date
         Get
-            If mEventReviewedDate.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mEventReviewedDate.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mEventReviewedDate.Value
         End Get
         Set(ByVal value As Date)
@@ -1489,7 +1501,7 @@ Public Class dcSafetyEventOLD
 
     Public Property InvestigatorEmail() As String
         Get
-            If mInvestigatorEmail.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mInvestigatorEmail.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mInvestigatorEmail.Value
         End Get
         Set(ByVal value As String)
@@ -1512,7 +1524,7 @@ Public Class dcSafetyEventOLD
 
     Public Property InvestigatorName() As String
         Get
-            If mInvestigatorName.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mInvestigatorName.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mInvestigatorName.Value
         End Get
         Set(ByVal value As String)
@@ -1535,7 +1547,7 @@ Public Class dcSafetyEventOLD
 
     Public Property InvestigatorPhonenumber() As String
         Get
-            If mInvestigatorPhonenumber.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mInvestigatorPhonenumber.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mInvestigatorPhonenumber.Value
         End Get
         Set(ByVal value As String)
@@ -1558,7 +1570,7 @@ Public Class dcSafetyEventOLD
 
     Public Property InvestigatorTitle() As String
         Get
-            If mInvestigatorTitle.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mInvestigatorTitle.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mInvestigatorTitle.Value
         End Get
         Set(ByVal value As String)
@@ -1581,7 +1593,7 @@ Public Class dcSafetyEventOLD
 
     Public Property ManualDate() As Date
         Get
-            If mManualDate.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mManualDate.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mManualDate.Value
         End Get
         Set(ByVal value As Date)
@@ -1604,7 +1616,7 @@ Public Class dcSafetyEventOLD
 
     Public Property ManualRevisions() As String
         Get
-            If mManualRevisions.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mManualRevisions.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mManualRevisions.Value
         End Get
         Set(ByVal value As String)
@@ -1627,7 +1639,7 @@ Public Class dcSafetyEventOLD
 
     Public Property OtherWitnesses() As String
         Get
-            If mOtherWitnesses.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mOtherWitnesses.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mOtherWitnesses.Value
         End Get
         Set(ByVal value As String)
@@ -1650,7 +1662,7 @@ Public Class dcSafetyEventOLD
 
     Public Property PartiesInvolved() As String
         Get
-            If mPartiesInvolved.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mPartiesInvolved.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mPartiesInvolved.Value
         End Get
         Set(ByVal value As String)
@@ -1673,7 +1685,7 @@ Public Class dcSafetyEventOLD
 
     Public Property ProbableCause() As String
         Get
-            If mProbableCause.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mProbableCause.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mProbableCause.Value
         End Get
         Set(ByVal value As String)
@@ -1696,7 +1708,7 @@ Public Class dcSafetyEventOLD
 
     Public Property ProcedureAddedTo() As String
         Get
-            If mProcedureAddedTo.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mProcedureAddedTo.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mProcedureAddedTo.Value
         End Get
         Set(ByVal value As String)
@@ -1719,7 +1731,7 @@ Public Class dcSafetyEventOLD
 
     Public Property ProcedureChange() As String
         Get
-            If mProcedureChange.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mProcedureChange.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mProcedureChange.Value
         End Get
         Set(ByVal value As String)
@@ -1742,7 +1754,7 @@ Public Class dcSafetyEventOLD
 
     Public Property ProcedureRevisedBy() As String
         Get
-            If mProcedureRevisedBy.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mProcedureRevisedBy.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mProcedureRevisedBy.Value
         End Get
         Set(ByVal value As String)
@@ -1765,7 +1777,7 @@ Public Class dcSafetyEventOLD
 
     Public Property ReportedByEmail() As String
         Get
-            If mReportedByEmail.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mReportedByEmail.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mReportedByEmail.Value
         End Get
         Set(ByVal value As String)
@@ -1788,7 +1800,7 @@ Public Class dcSafetyEventOLD
 
     Public Property ReportedByName() As String
         Get
-            If mReportedByName.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mReportedByName.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mReportedByName.Value
         End Get
         Set(ByVal value As String)
@@ -1811,7 +1823,7 @@ Public Class dcSafetyEventOLD
 
     Public Property ReportedByPhonenumber() As String
         Get
-            If mReportedByPhonenumber.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mReportedByPhonenumber.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mReportedByPhonenumber.Value
         End Get
         Set(ByVal value As String)
@@ -1834,7 +1846,7 @@ Public Class dcSafetyEventOLD
 
     Public Property ReportedByTitle() As String
         Get
-            If mReportedByTitle.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mReportedByTitle.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mReportedByTitle.Value
         End Get
         Set(ByVal value As String)
@@ -1857,7 +1869,7 @@ Public Class dcSafetyEventOLD
 
     Public Property ResolutionAction() As String
         Get
-            If mResolutionAction.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mResolutionAction.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mResolutionAction.Value
         End Get
         Set(ByVal value As String)
@@ -1880,7 +1892,7 @@ Public Class dcSafetyEventOLD
 
     Public Property ResolutionActionByEmail() As String
         Get
-            If mResolutionActionByEmail.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mResolutionActionByEmail.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mResolutionActionByEmail.Value
         End Get
         Set(ByVal value As String)
@@ -1903,7 +1915,7 @@ Public Class dcSafetyEventOLD
 
     Public Property ResolutionActionByName() As String
         Get
-            If mResolutionActionByName.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mResolutionActionByName.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mResolutionActionByName.Value
         End Get
         Set(ByVal value As String)
@@ -1926,7 +1938,7 @@ Public Class dcSafetyEventOLD
 
     Public Property ResolutionActionByPhonenumber() As String
         Get
-            If mResolutionActionByPhonenumber.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mResolutionActionByPhonenumber.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mResolutionActionByPhonenumber.Value
         End Get
         Set(ByVal value As String)
@@ -1949,7 +1961,7 @@ Public Class dcSafetyEventOLD
 
     Public Property ResolutionActionByTitle() As String
         Get
-            If mResolutionActionByTitle.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mResolutionActionByTitle.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mResolutionActionByTitle.Value
         End Get
         Set(ByVal value As String)
@@ -1972,7 +1984,7 @@ Public Class dcSafetyEventOLD
 
     Public Property TrainingByEmail() As String
         Get
-            If mTrainingByEmail.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mTrainingByEmail.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mTrainingByEmail.Value
         End Get
         Set(ByVal value As String)
@@ -1995,7 +2007,7 @@ Public Class dcSafetyEventOLD
 
     Public Property TrainingByName() As String
         Get
-            If mTrainingByName.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mTrainingByName.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mTrainingByName.Value
         End Get
         Set(ByVal value As String)
@@ -2018,7 +2030,7 @@ Public Class dcSafetyEventOLD
 
     Public Property TrainingByPhonenumber() As String
         Get
-            If mTrainingByPhonenumber.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mTrainingByPhonenumber.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mTrainingByPhonenumber.Value
         End Get
         Set(ByVal value As String)
@@ -2041,7 +2053,7 @@ Public Class dcSafetyEventOLD
 
     Public Property TrainingByTitle() As String
         Get
-            If mTrainingByTitle.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mTrainingByTitle.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mTrainingByTitle.Value
         End Get
         Set(ByVal value As String)
@@ -2064,7 +2076,7 @@ Public Class dcSafetyEventOLD
 
     Public Property TrainingCompleted() As Date
         Get
-            If mTrainingCompleted.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mTrainingCompleted.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mTrainingCompleted.Value
         End Get
         Set(ByVal value As Date)
@@ -2087,7 +2099,7 @@ Public Class dcSafetyEventOLD
 
     Public Property TrainingRequired() As String
         Get
-            If mTrainingRequired.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mTrainingRequired.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mTrainingRequired.Value
         End Get
         Set(ByVal value As String)
@@ -2110,7 +2122,7 @@ Public Class dcSafetyEventOLD
 
     Public Property TrainingRequiredFor() As String
         Get
-            If mTrainingRequiredFor.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mTrainingRequiredFor.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mTrainingRequiredFor.Value
         End Get
         Set(ByVal value As String)
@@ -2133,7 +2145,7 @@ Public Class dcSafetyEventOLD
 
     Public Property WhatHappened() As String
         Get
-            If mWhatHappened.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 Then ReadFromDatabase(mSafetyEventID.Value)
+            If mWhatHappened.Source = cDBStatusBase.eSource.Initial And mSafetyEventID.Value > 0 And Not bClassDataHasChanged Then ReadFromDatabase(mSafetyEventID.Value)
             Return mWhatHappened.Value
         End Get
         Set(ByVal value As String)
