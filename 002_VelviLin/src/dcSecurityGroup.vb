@@ -26,6 +26,17 @@ Public Class dcSecurityGroup
     Private Sub CauseClassDataChangedEvent()
         RaiseEvent ClassDataChanged(mClassDataHasChanged)
     End Sub
+    Private Sub CloseRecordset(ByVal rs As ADODB.Recordset)
+        Try
+            If (rs.State And ObjectStateEnum.adStateOpen) <> 0 Then
+                If rs.EditMode <> EditModeEnum.adEditNone Then
+                    rs.CancelUpdate()
+                End If
+                rs.Close()
+            End If
+        Catch
+        End Try
+    End Sub
     '------------------------------------------------------------------------------------------
     Public Sub New(ByRef dbCn As ADODB.Connection)
         MyBase.new()
@@ -115,11 +126,12 @@ Public Class dcSecurityGroup
                 'If adding a new record set the record ID which is read only
                 mSecurityGroupID.Value(currentTime) = securityGroupRS.Fields("SecurityGroupID").Value
                 securityGroupRS.Close()
+                HasChanged = False
             Catch ex
+                CloseRecordset(securityGroupRS)
                 MsgBox(ex.Message(), MsgBoxStyle.Critical, "dcSecurityGroup.SaveToDatabase")
                 saveStat = SaveStatus.SaveFailed
             End Try
-            HasChanged = False
         End If
         securityGroupRS = Nothing
         Return saveStat
@@ -140,6 +152,7 @@ Public Class dcSecurityGroup
             End If
             securityGroupRS.Close()
         Catch ex As Exception
+            CloseRecordset(securityGroupRS)
             MsgBox(ex.Message())
             DeleteFromDatabase = False
         End Try
