@@ -95,7 +95,7 @@ Public Class dcSecurityGroupAccess
 
     ''' <summary>
     ''' Returns NoChangesNothingSaved at once when nothing has changed. Past that point HasChanged
-    ''' is cleared on every path, including SaveFailed.
+    ''' is cleared unless the result is SaveFailed.
     ''' </summary>
     Public Function SaveToDatabase() As SaveStatus
 
@@ -162,12 +162,16 @@ Public Class dcSecurityGroupAccess
                 '   Couldn't update the records
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "dcSecurityGroupAccess.SaveToDatabase")
                 SaveToDatabase = SaveStatus.SaveFailed
+                If securityGroupAccessRS.State = ADODB.ObjectStateEnum.adStateOpen Then
+                    If securityGroupAccessRS.EditMode <> ADODB.EditModeEnum.adEditNone Then securityGroupAccessRS.CancelUpdate()
+                    securityGroupAccessRS.Close()
+                End If
             End Try
 
         End If
 
         '   The data no longer has changes against the database
-        HasChanged = False
+        If SaveToDatabase <> SaveStatus.SaveFailed Then HasChanged = False
 
         '   Destroy the ADO recordset
         securityGroupAccessRS = Nothing
