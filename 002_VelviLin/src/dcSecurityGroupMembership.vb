@@ -94,7 +94,7 @@ Public Class dcSecurityGroupMembership
 
     ''' <summary>
     ''' Returns NoChangesNothingSaved at once when nothing has changed. Past that point HasChanged
-    ''' is cleared on every path, including SaveFailed.
+    ''' is cleared on every path except SaveFailed.
     ''' </summary>
     Public Function SaveToDatabase() As SaveStatus
 
@@ -156,12 +156,16 @@ Public Class dcSecurityGroupMembership
                 '   Couldn't update the records
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "dcSecurityGroupMembership.SaveToDatabase")
                 SaveToDatabase = SaveStatus.SaveFailed
+                If (securityGroupMembershipRS.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
+                    If securityGroupMembershipRS.EditMode <> ADODB.EditModeEnum.adEditNone Then securityGroupMembershipRS.CancelUpdate()
+                    securityGroupMembershipRS.Close()
+                End If
             End Try
 
         End If
 
         '   The data no longer has changes against the database
-        HasChanged = False
+        If SaveToDatabase <> SaveStatus.SaveFailed Then HasChanged = False
 
         '   Destroy the ADO recordset
         securityGroupMembershipRS = Nothing
