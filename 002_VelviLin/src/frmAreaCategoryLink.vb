@@ -106,6 +106,9 @@ Public Class frmAreaCategoryLink
 
     Private Sub AreasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AreasToolStripMenuItem.Click
         Dim frmArea As New frmAreaList(mSystemConfiguration)
+        If SaveToolStripMenuItem.Enabled AndAlso MsgBox("Save combinations?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+            SaveToolStripMenuItem_Click(sender, e)
+        End If
         frmArea.ShowDialog()
         Me.Cursor = Cursors.WaitCursor
         Dim dtExit As Date = DateAdd(DateInterval.Second, 1, Now)
@@ -118,6 +121,9 @@ Public Class frmAreaCategoryLink
 
     Private Sub CategoriesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CategoriesToolStripMenuItem.Click
         Dim frmCategoryRecordset As New frmCategoryList(mSystemConfiguration)
+        If SaveToolStripMenuItem.Enabled AndAlso MsgBox("Save combinations?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+            SaveToolStripMenuItem_Click(sender, e)
+        End If
         frmCategoryRecordset.ShowDialog()
         Me.Cursor = Cursors.WaitCursor
         Dim dtExit As Date = DateAdd(DateInterval.Second, 1, Now)
