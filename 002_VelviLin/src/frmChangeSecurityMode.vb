@@ -57,7 +57,7 @@ Public Class frmChangeSecurityMode
 
     Private Sub SetupSecurity()
         If Not mSystemConfiguration.SystemUser.Allow(cSecurityFeature.Feature.UserManagement, cSystemUser.Rights.Read) Then
-            Me.Close()
+            If Me.IsHandleCreated Then Me.Close()
         End If
         ' With Read but not Full rights, the mode can be viewed but not changed.
         If Not mSystemConfiguration.SystemUser.Allow(cSecurityFeature.Feature.UserManagement, cSystemUser.Rights.Full) Then
@@ -270,6 +270,6 @@ ChangeMode:
     End Function
 
     Private Sub frmChangeSecurityMode_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-
+        Call SetupSecurity()
     End Sub
 End Class
