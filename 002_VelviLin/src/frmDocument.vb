@@ -3,6 +3,7 @@ Public Class frmDocument
     Private WithEvents mOriginalDocument As cDocument
     Private mRiskArea As cRiskArea
     Private mSystemConfiguration As cSystemConfiguration
+    Private mCancelClose As Boolean
     Public Sub New(ByRef document As cDocument, _
                     ByRef systemConfiguration As cSystemConfiguration, _
                     ByRef riskArea As cRiskArea)
@@ -46,17 +47,25 @@ Public Class frmDocument
         If mRiskArea.RiskAreaID = 1 Then
             If mSystemConfiguration.SystemUser(cSecurityFeature.Feature.FlightRiskConfiguration, cSystemUser.Rights.Write) Then
                 Me.ContentTextBox.ReadOnly = False
+                Me.NameTextBox.ReadOnly = False
+                Me.ContentTypeTextBox.ReadOnly = False
                 Me.InactiveCheckBox.Enabled = True
             Else
                 Me.ContentTextBox.ReadOnly = True
+                Me.NameTextBox.ReadOnly = True
+                Me.ContentTypeTextBox.ReadOnly = True
                 Me.InactiveCheckBox.Enabled = False
             End If
         ElseIf mRiskArea.RiskAreaID = 2 Then
             If mSystemConfiguration.SystemUser(cSecurityFeature.Feature.MaintRiskConfiguration, cSystemUser.Rights.Write) Then
                 Me.ContentTextBox.ReadOnly = False
+                Me.NameTextBox.ReadOnly = False
+                Me.ContentTypeTextBox.ReadOnly = False
                 Me.InactiveCheckBox.Enabled = True
             Else
                 Me.ContentTextBox.ReadOnly = True
+                Me.NameTextBox.ReadOnly = True
+                Me.ContentTypeTextBox.ReadOnly = True
                 Me.InactiveCheckBox.Enabled = False
             End If
         End If
@@ -66,12 +75,14 @@ Public Class frmDocument
         Dim answer As MsgBoxResult
         Dim results As dcDocument.SaveStatus
         Dim ex As Exception
+        Dim saved As Boolean
 
 
         If mDocument.HasChanged Then
             If ask Then
                 msg = Me.Text & " has changed.  Do you want to save?"
                 answer = MsgBox(msg, MsgBoxStyle.YesNoCancel)
+                mCancelClose = (answer = MsgBoxResult.Cancel)
             End If
             ' When ask is False no prompt is shown and answer keeps its default value, so the ask
             ' = False test alone triggers the save.
@@ -91,13 +102,14 @@ Public Class frmDocument
                     ' transaction back.
                     If results > 1 Then
                         mOriginalDocument.dbConnection.CommitTrans()
+                        ' The working copy is reloaded from the original so it shows the values as
+                        ' they stand after the save.
+                        mDocument.CopyFrom(mOriginalDocument)
+                        mDocument.HasChanged = mOriginalDocument.HasChanged
+                        saved = True
                     Else
                         mOriginalDocument.dbConnection.RollbackTrans()
                     End If
-                    ' The working copy is reloaded from the original so it shows the values as
-                    ' they stand after the save attempt.
-                    mDocument.CopyFrom(mOriginalDocument)
-                    mDocument.HasChanged = mOriginalDocument.HasChanged
                 Catch ex
                     ' Any exception rolls back, shows its message and reports SaveFailed.
                     mOriginalDocument.dbConnection.RollbackTrans()
@@ -106,9 +118,9 @@ Public Class frmDocument
                 End Try
             End If
         End If
-        ' This runs whether or not anything was saved. SetupForm clears HasChanged and disables
-        ' Save, so a No or Cancel answer also drops the changed state.
-        SetupForm()
+        ' This runs only after a committed save. SetupForm clears HasChanged and disables
+        ' Save, so unsaved edits keep their changed state.
+        If saved Then SetupForm()
         Return results
     End Function
 
@@ -122,8 +134,10 @@ Public Class frmDocument
     End Sub
 
     Private Sub frmDocumentFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Cancel in the prompt skips saving but does not stop the form closing.
+        ' Cancel in the prompt skips saving and stops the form closing.
+        mCancelClose = False
         SaveRecord(True)
+        e.Cancel = mCancelClose
     End Sub
 
     Private Sub mOriginalDocument_LastUpdatedMismatch(ByRef Cancel As Boolean) Handles mOriginalDocument.LastUpdatedMismatch
