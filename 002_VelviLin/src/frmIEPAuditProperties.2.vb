@@ -55,7 +55,7 @@ Partial Public Class frmIEPAuditProperties
 
         ' Only Cancel from SaveRecord stops the close. Yes, No or no prompt at all let it
         ' continue.
-        If mAudit.HasChanged = True Then
+        If Not mAudit Is Nothing AndAlso mAudit.HasChanged = True Then
             Response = SaveRecord(True)
             If Response = MsgBoxResult.Cancel Then
                 e.Cancel = True
@@ -176,6 +176,11 @@ Partial Public Class frmIEPAuditProperties
             dtpClosed.Checked = True
         End If
 
+        Dim LeaderName As String = mAudit.AuditLeaderName
+        Dim LeaderEmail As String = mAudit.AuditLeaderEmail
+        Dim LeaderPhonenumber As String = mAudit.AuditLeaderPhonenumber
+        Dim LeaderTitle As String = mAudit.AuditLeaderTitle
+
         txtAuditLeaderName2.Text = mAudit.InvestigatorName
         txtAuditLeaderEMail2.Text = mAudit.InvestigatorEmail
         txtAuditLeaderPhoneNumber2.Text = mAudit.InvestigatorPhonenumber
@@ -184,11 +189,11 @@ Partial Public Class frmIEPAuditProperties
         ' These leader boxes are filled after the "2" boxes because each pair copies into the
         ' other through TextChanged. Filling the "2" boxes pushes the investigator values into the
         ' leader boxes and into mAudit, and these lines then overwrite both with the audit's own
-        ' leader values.
-        txtAuditLeaderName.Text = mAudit.AuditLeaderName
-        txtAuditLeaderEMail.Text = mAudit.AuditLeaderEmail
-        txtAuditLeaderPhoneNumber.Text = mAudit.AuditLeaderPhonenumber
-        txtAuditLeaderTitle.Text = mAudit.AuditLeaderTitle
+        ' leader values, read before the "2" boxes were filled.
+        txtAuditLeaderName.Text = LeaderName
+        txtAuditLeaderEMail.Text = LeaderEmail
+        txtAuditLeaderPhoneNumber.Text = LeaderPhonenumber
+        txtAuditLeaderTitle.Text = LeaderTitle
 
         txtResolutionByName.Text = mAudit.ResolutionActionByName
         txtResolutionByEMail.Text = mAudit.ResolutionActionByEmail
