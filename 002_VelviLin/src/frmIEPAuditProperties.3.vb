@@ -272,7 +272,7 @@ Partial Public Class frmIEPAuditProperties
             'category or if the detail exactly matches the detail then set it
             'If it doesn't tell the end user we want to update it and ask if they want to 
             'update it
-            If mAudit.IEPAuditID < 1 Then
+            If mAudit.IEPAuditID < 1 OrElse (rtfAuditDescription.Text = "" AndAlso Me.Visible) Then
                 ' Setting Text raises rtfAuditDescription_TextChanged, which copies the new text
                 ' into mAudit.AuditDescription.
                 rtfAuditDescription.Text = lSelected.Detail
