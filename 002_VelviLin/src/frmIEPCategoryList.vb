@@ -79,6 +79,7 @@ Public Class frmIEPCategoryList
             IEPCategoryChangeEvent(mSystemConfiguration)
         Catch ex As Exception
             mSystemConfiguration.DatabaseConnection.RollbackTrans()
+            MsgBox("The category could not be deleted." & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
