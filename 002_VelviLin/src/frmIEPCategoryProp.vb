@@ -83,6 +83,9 @@ Public Class frmIEPCategoryProp
                     NameTextBox.Focus()
                     Return dcIEPCategory.SaveStatus.SaveCanceled
                 End If
+                Dim backup As New cIEPCategory(mOriginalIEPCategory.dbConnection)
+                Dim backupChanged As Boolean = mOriginalIEPCategory.HasChanged
+                backup.CopyFrom(mOriginalIEPCategory)
                 Try
                     mOriginalIEPCategory.CopyFrom(mIEPCategory)
                     ' The save runs inside a transaction on the shared connection: it commits only
@@ -100,6 +103,11 @@ Public Class frmIEPCategoryProp
                     MsgBox(ex.Message)
                     saveResult = SaveStatus.SaveFailed
                 End Try
+                If saveResult <= SaveStatus.SaveCanceled Then
+                    mOriginalIEPCategory.CopyFrom(backup)
+                    mOriginalIEPCategory.HasChanged = backupChanged
+                    If ask Then saveResult = SaveStatus.SaveCanceled
+                End If
                 ' Other windows are notified after every save attempt, including one that was
                 ' rolled back.
                 IEPCategoryChangeEvent(mSystemConfiguration)
@@ -119,7 +127,7 @@ Public Class frmIEPCategoryProp
         Dim status As dcIEPCategory.SaveStatus
 
         status = SaveRecord(True)
-        ' The window stays open both when the user picks Cancel and when the name is empty.
+        ' The window stays open when the user picks Cancel, when the name is empty and when the save fails.
         If status = SaveStatus.SaveCanceled Then e.Cancel = True
     End Sub
 #End Region
