@@ -213,6 +213,7 @@ Public Class frmIEPMain
             rs.Open(strSQL, dbConnection)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Exit Sub
         End Try
 
         While Not rs.EOF
