@@ -328,6 +328,7 @@ Public Class frmRiskAssessment
             sBracket = "0 - " & CStr(mRiskAssessment.Bracket1ScoreEnd)
             mRiskAssessment.BracketNumber = 1
             ScoreStatusToolStripLabel.ForeColor = Color.Green
+            ScoreStatusToolStripLabel.ResetBackColor()
             ScoreStatusToolStripLabel.Text = mRiskAssessment.Bracket1Value
         ElseIf subTotal <= mRiskAssessment.Bracket2ScoreEnd Then
             sBracket = CStr(mRiskAssessment.Bracket1ScoreEnd + 1) & " - " & CStr(mRiskAssessment.Bracket2ScoreEnd)
@@ -476,7 +477,7 @@ Public Class frmRiskAssessment
             NewDetailRow(colWeight) = item.Weight
             NewDetailRow(5) = item.Remarks
 
-            If item.IsChecked And Not item.HazardRemoved Then NewDetailRow(colScore) = item.Weight
+            If item.IsChecked Then NewDetailRow(colScore) = If(item.HazardRemoved, CObj("0"), CObj(item.Weight))
 
         Next
 
@@ -695,10 +696,15 @@ Public Class frmRiskAssessment
                         MsgBox("This assessment has been saved.Any Criteria changes will only be available on new Risk Assessments.")
                     Else
                         ' Otherwise update the detail records based on any changes.
+                        Dim wasChanged As Boolean = mRiskAssessment.HasChanged
                         mRiskAssessment.Detail.ReadFromDatabase(mRiskAssessment)
                         ' SetupForm rebuilds every control and the grid from mRiskAssessment and
                         ' clears HasChanged.
                         SetupForm()
+                        If wasChanged Then
+                            mRiskAssessment.HasChanged = True
+                            mRiskAssessment_ClassDataChanged(True)
+                        End If
                     End If
                 End If
             Catch ex As Exception
@@ -751,8 +757,13 @@ Public Class frmRiskAssessment
                         MsgBox("This assessment has been saved.Any Criteria changes will only be available on new Risk Assessments.")
                     Else
                         ' Otherwise update the detail records based on any changes.
+                        Dim wasChanged As Boolean = mRiskAssessment.HasChanged
                         mRiskAssessment.Detail.ReadFromDatabase(mRiskAssessment)
                         SetupForm()
+                        If wasChanged Then
+                            mRiskAssessment.HasChanged = True
+                            mRiskAssessment_ClassDataChanged(True)
+                        End If
                     End If
                 End If
             Catch ex As Exception
@@ -777,7 +788,7 @@ Public Class frmRiskAssessment
 
     ''' <summary>
     ''' Lists the distinct non-null UserText1 values already used in this area, sorted. Items are
-    ''' appended without clearing the list first.
+    ''' cleared first and then filled again.
     ''' </summary>
     Public Sub LoadUserTextComboBox()
 
@@ -794,6 +805,7 @@ Public Class frmRiskAssessment
         ' A value of -1 for cursor and lock type is ADO's unspecified value, which leaves the
         ' choice to the provider.
         rs.Open(sSQL, mRiskAssessment.dbConnection, -1, -1)
+        UserTextComboBox.Items.Clear()
         While Not rs.EOF
             UserTextComboBox.Items.Add(rs.Fields("UserText1").Value)
             rs.MoveNext()
@@ -824,7 +836,7 @@ Public Class frmRiskAssessment
         Dim ht As C1.Win.C1FlexGrid.HitTestInfo = C1FlexGrid.HitTest(e.X, e.Y)
 
         ' Row 0 is the column header.
-        If ht.Row = 0 Then Exit Sub 'This is not a detail line.
+        If ht.Row <= 0 Then Exit Sub 'This is not a detail line.
 
         Try
             If C1FlexGrid.Row >= 0 And C1FlexGrid.Col >= 0 Then
@@ -934,6 +946,7 @@ Public Class frmRiskAssessment
                 End If
             Else
                 ToolTip.Active = False
+                s_FramesInQueue = C1FlexGrid.MouseRow
             End If
 
         Catch ex As Exception
