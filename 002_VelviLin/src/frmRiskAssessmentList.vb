@@ -431,7 +431,7 @@ Public Class frmRiskAssessmentList
     Private Sub PrintToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripButton.Click
         Try
             Dim RiskAssessment As cRiskAssessment
-            ' Any error from here on is caught and dropped without a message. The preview window
+            ' Any error from here on is caught and shown in a message. The preview window
             ' is shown before PrintRiskAssessment fills the document.
             RiskAssessment = CType(ListView.SelectedItems.Item(0).Tag, cRiskAssessment)
             RiskAssessment.ReadFromDatabase(RiskAssessment.RiskAssessmentID)
@@ -443,6 +443,7 @@ Public Class frmRiskAssessmentList
             fpView.Show()
             Call PrintRiskAssessment(doc, RiskAssessment)
         Catch Ex As Exception
+            MsgBox(Ex.Message)
         End Try
 
     End Sub
@@ -470,6 +471,7 @@ Public Class frmRiskAssessmentList
             Me.UseWaitCursor = False
         Catch ex As Exception
             Me.UseWaitCursor = False
+            MsgBox(ex.Message)
             If mSystemConfiguration.DatabaseConnection.State <> 1 Then
                 mSystemConfiguration.DatabaseConnection.Open()
             End If
