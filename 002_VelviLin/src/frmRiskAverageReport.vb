@@ -422,7 +422,7 @@ Public Class frmRiskAverageReport
         SetDates()
     End Sub
     ''' <summary>
-    ''' Both date bounds are exclusive. The risk area is filtered in HAVING after grouping by month
+    ''' The start bound is inclusive and the end bound exclusive. The risk area is filtered in HAVING after grouping by month
     ''' text and area.
     ''' </summary>
     Private Function SqlSELTotalRiskMonthlyCounts(ByVal RiskAreaID As Long, ByVal StartDate As DateTime, ByVal EndDate As DateTime) As String
@@ -433,8 +433,8 @@ Public Class frmRiskAverageReport
         SQLText = SQLText & "SUM(RiskAssessment.Score) as TotalScore," & vbCr
         SQLText = SQLText & "COUNT(RiskAssessment.RiskAssessmentID) as Flights" & vbCr
         SQLText = SQLText & "FROM RiskAssessment" & vbCr
-        SQLText = SQLText & "WHERE RiskAssessment.UserDate1 > #" & StartDate.ToString & "#" & vbCr
-        SQLText = SQLText & "AND RiskAssessment.UserDate1 < #" & EndDate.ToString & "#" & vbCr
+        SQLText = SQLText & "WHERE RiskAssessment.UserDate1 >= #" & StartDate.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#" & vbCr
+        SQLText = SQLText & "AND RiskAssessment.UserDate1 < #" & EndDate.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#" & vbCr
         SQLText = SQLText & "GROUP BY" & vbCr
         SQLText = SQLText & "Format([UserDate1],'mm-yyyy')," & vbCr
         SQLText = SQLText & "RiskAssessment.RiskAreaID" & vbCr
