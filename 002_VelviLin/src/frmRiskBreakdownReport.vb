@@ -48,7 +48,7 @@ Public Class frmRiskBreakdownReport
     Private Sub LoadChartData()
 
         mStartDate = FirstDay(DateTimePicker1.Value)
-        ' The span covers whole months, and both queries use strict > and < against these bounds.
+        ' The span covers whole months, and both queries use >= and < against these bounds.
         mEndDate = LastSecond(LastDay(DateTimePicker2.Value))
         MonthsLabel.Text = TrackBar.Value & " Months"
 
@@ -157,7 +157,7 @@ Public Class frmRiskBreakdownReport
                     ' then &HFF000000. When Black is reached, the next colour wraps back to White.
                     If aSeriesColor(aBracketNumber - 1) = Color.Transparent Then
                         aSeriesColor(aBracketNumber - 1) = Color.White
-                    ElseIf aSeriesColor(aBracketNumber - 1) = Color.Black Then
+                    ElseIf aSeriesColor(aBracketNumber - 1).ToArgb = Color.Black.ToArgb Then
                         aSeriesColor(aBracketNumber - 1) = Color.White
                     Else
                         'First need to get the arbg value
@@ -413,7 +413,8 @@ Public Class frmRiskBreakdownReport
         Doc.RenderBlockText(vbCr)
 
         ' Average over the whole span, for example 540 over 120 flights gives 4.5.
-        Dim aAverageRisk As Double = mTotalRisk / mTotalFlights
+        Dim aAverageRisk As Double = 0
+        If mTotalFlights > 0 Then aAverageRisk = mTotalRisk / mTotalFlights
         Dim AverageRiskString As String = "Average Risk Score  " & mStartDate.ToString("dd-MMM-yyyy") & _
                 "  to  " & mEndDate.ToString("dd-MMM-yyyy") & ":  " & aAverageRisk.ToString("0.#")
         Doc.RenderBlockText(AverageRiskString, LargeBoldFont, Color.Black, C1.C1PrintDocument.AlignHorzEnum.Center)
@@ -548,16 +549,17 @@ Public Class frmRiskBreakdownReport
         tSql &= "RiskAssessment.RiskAreaID," & vbCr
         tSql &= "Count(RiskAssessment.RiskAssessmentID) AS IDCount" & vbCr
         tSql &= "FROM RiskAssessment" & vbCr
-        tSql &= "WHERE RiskAssessment.UserDate1 > #" & StartDate.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#" & vbCr
+        tSql &= "WHERE RiskAssessment.UserDate1 >= #" & StartDate.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#" & vbCr
         tSql &= "AND RiskAssessment.UserDate1 < #" & EndDate.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#" & vbCr
         tSql &= "GROUP BY" & vbCr
         tSql &= "Format([UserDate1],'mm-yyyy')," & vbCr
         tSql &= "RiskAssessment.ScoreBracket," & vbCr
         tSql &= "RiskAssessment.BracketNumber," & vbCr
         tSql &= "IIf([TotalOfHazardsRemoved] > 0,True,False)," & vbCr
+        tSql &= "Format([UserDate1],'yyyymm')," & vbCr
         tSql &= "RiskAssessment.RiskAreaID" & vbCr
         tSql &= "HAVING (RiskAssessment.RiskAreaID = " & RiskAreaID & ")" & vbCr
-        tSql &= "ORDER BY RiskAssessment.ScoreBracket, IIf([TotalOfHazardsRemoved] > 0, True, False) DESC;" & vbCr
+        tSql &= "ORDER BY RiskAssessment.ScoreBracket, IIf([TotalOfHazardsRemoved] > 0, True, False) DESC, Format([UserDate1],'yyyymm');" & vbCr
 
         Return tSql
     End Function
@@ -569,7 +571,7 @@ Public Class frmRiskBreakdownReport
         tSql &= "Format([UserDate1],'mm-yyyy') AS Month," & vbCr
         tSql &= "SUM(RiskAssessment.Score) as TotalScore" & vbCr
         tSql &= "FROM RiskAssessment" & vbCr
-        tSql &= "WHERE RiskAssessment.UserDate1 > #" & StartDate.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#" & vbCr
+        tSql &= "WHERE RiskAssessment.UserDate1 >= #" & StartDate.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#" & vbCr
         tSql &= "AND RiskAssessment.UserDate1 < #" & EndDate.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#" & vbCr
         tSql &= "GROUP BY" & vbCr
         tSql &= "Format([UserDate1],'mm-yyyy')," & vbCr
