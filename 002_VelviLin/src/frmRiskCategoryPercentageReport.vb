@@ -2,6 +2,7 @@ Imports System.Drawing.Printing
 Imports C1.C1PrintDocument
 Imports C1.Win.C1Chart
 Imports ADODB
+Imports System.Globalization
 
 Public Class frmRiskCategoryPercentageReport
     Private mSystemConfig As cSystemConfiguration
@@ -95,7 +96,7 @@ Public Class frmRiskCategoryPercentageReport
         MonthIndex = 0
         While Not LocalRecordSet.EOF
             Month = Date.Parse(CStr(LocalRecordSet.Fields("Month").Value))
-            If Month < mEndDate And Month > mStartDate Then
+            If Month < mEndDate And Month >= mStartDate Then
                 ' The cursor only moves forward, which relies on the totals query returning months
                 ' in ascending order (it orders by yyyymm).
                 While Month <> StartDateCursor
@@ -202,7 +203,7 @@ Public Class frmRiskCategoryPercentageReport
         Me.PercentageBreakdownChart.ChartArea.AxisX.AnnoMethod = AnnotationMethodEnum.ValueLabels
         Me.PercentageBreakdownChart.ChartArea.AxisX.AnnotationRotation = 45
 
-        Me.PercentageBreakdownChart.ChartArea.AxisY.Text = "Flights"
+        Me.PercentageBreakdownChart.ChartArea.AxisY.Text = "Percentage"
         Me.PercentageBreakdownChart.ChartArea.AxisY.AutoMinor = False
         Me.PercentageBreakdownChart.ChartArea.AxisY.TickMinor = 0
         Me.PercentageBreakdownChart.ChartArea.AxisY.AutoMajor = True
@@ -523,8 +524,8 @@ Public Class frmRiskCategoryPercentageReport
         ' The month totals are limited to the same risk area, so each month's shares are
         ' calculated against that area's count alone.
         SQL = SQL & "HAVING (RiskAssessment.RiskAreaID = " & RiskAreaID & ")) as MonthlyTotal" & vbCr
-        SQL = SQL & "WHERE RiskAssessment.UserDate1 > #" & StartDate.ToString & "#" & vbCr
-        SQL = SQL & "AND RiskAssessment.UserDate1 < #" & EndDate.ToString & "#" & vbCr
+        SQL = SQL & "WHERE RiskAssessment.UserDate1 >= #" & StartDate.ToString("MM/dd/yyyy HH:mm:ss", CultureInfo.InvariantCulture) & "#" & vbCr
+        SQL = SQL & "AND RiskAssessment.UserDate1 < #" & EndDate.ToString("MM/dd/yyyy HH:mm:ss", CultureInfo.InvariantCulture) & "#" & vbCr
         SQL = SQL & "AND  MonthlyTotal.Month = Format([UserDate1],'mm-yyyy')" & vbCr
         SQL = SQL & "GROUP BY" & vbCr
         SQL = SQL & "Format([UserDate1],'mm-yyyy')," & vbCr
@@ -547,8 +548,8 @@ Public Class frmRiskCategoryPercentageReport
         SQL = SQL & "Format([UserDate1],'mm-yyyy') AS Month," & vbCr
         SQL = SQL & "SUM(RiskAssessment.Score) as TotalScore" & vbCr
         SQL = SQL & "FROM RiskAssessment" & vbCr
-        SQL = SQL & "WHERE RiskAssessment.UserDate1 > #" & StartDate.ToString & "#" & vbCr
-        SQL = SQL & "AND RiskAssessment.UserDate1 < #" & EndDate.ToString & "#" & vbCr
+        SQL = SQL & "WHERE RiskAssessment.UserDate1 >= #" & StartDate.ToString("MM/dd/yyyy HH:mm:ss", CultureInfo.InvariantCulture) & "#" & vbCr
+        SQL = SQL & "AND RiskAssessment.UserDate1 < #" & EndDate.ToString("MM/dd/yyyy HH:mm:ss", CultureInfo.InvariantCulture) & "#" & vbCr
         SQL = SQL & "GROUP BY" & vbCr
         SQL = SQL & "Format([UserDate1],'mm-yyyy')," & vbCr
         ' Grouping by "yyyymm" as well lets the rows be ordered by date, since "mm-yyyy" would
