@@ -208,6 +208,7 @@ Public Class frmRiskConfiguration
     Private Sub EditRiskAreaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditRiskAreaToolStripMenuItem.Click
         Dim myRiskAreaProperties As frmRiskAreaProperties = New frmRiskAreaProperties(TreeView.SelectedNode.Tag, mSystemConfiguration)
         myRiskAreaProperties.ShowDialog(Me)
+        myRiskAreaProperties.Dispose()
         ' Reloads whatever the dialog result, so a cancelled dialog also refreshes.
         LoadTreeView()
     End Sub
@@ -218,6 +219,7 @@ Public Class frmRiskConfiguration
         RiskArea.ReadFromDatabase(-1) '-1 defaults for new
         Dim myRiskAreaProperties As frmRiskAreaProperties = New frmRiskAreaProperties(RiskArea, mSystemConfiguration)
         myRiskAreaProperties.ShowDialog(Me)
+        myRiskAreaProperties.Dispose()
         LoadTreeView()
     End Sub
 
@@ -228,10 +230,12 @@ Public Class frmRiskConfiguration
             ' Criteria nodes (level 3) are not opened here.
             Dim myRiskAreaProperties As frmRiskAreaProperties = New frmRiskAreaProperties(TreeView.SelectedNode.Tag, mSystemConfiguration)
             myRiskAreaProperties.ShowDialog(Me)
+            myRiskAreaProperties.Dispose()
             LoadTreeView()
         ElseIf e.Node.Level = 2 Then
             Dim myRiskCategoryProperties As frmRiskCategoryProperties = New frmRiskCategoryProperties(TreeView.SelectedNode.Tag, mSystemConfiguration)
             myRiskCategoryProperties.ShowDialog(Me)
+            myRiskCategoryProperties.Dispose()
             LoadTreeView()
         ElseIf e.Node.Level = 3 Then
             Exit Sub
@@ -250,6 +254,7 @@ Public Class frmRiskConfiguration
         RiskCategory.RiskAreaID = RiskArea.RiskAreaID
         Dim myRiskCategoryProperties As frmRiskCategoryProperties = New frmRiskCategoryProperties(RiskCategory, mSystemConfiguration)
         myRiskCategoryProperties.ShowDialog(Me)
+        myRiskCategoryProperties.Dispose()
         LoadTreeView()
     End Sub
 
@@ -257,6 +262,7 @@ Public Class frmRiskConfiguration
         'Edit Risk Category (Part of Risk Area)
         Dim myRiskCategoryProperties As frmRiskCategoryProperties = New frmRiskCategoryProperties(TreeView.SelectedNode.Tag, mSystemConfiguration)
         myRiskCategoryProperties.ShowDialog(Me)
+        myRiskCategoryProperties.Dispose()
         LoadTreeView()
     End Sub
 
@@ -267,6 +273,7 @@ Public Class frmRiskConfiguration
         Dim myRiskCriteriaProperties As frmRiskCriteriaProperties = New frmRiskCriteriaProperties(RiskCriteria, mSystemConfiguration)
         myTreeNode.Tag = RiskCriteria
         myRiskCriteriaProperties.ShowDialog(Me)
+        myRiskCriteriaProperties.Dispose()
         LoadTreeView()
     End Sub
 
@@ -294,6 +301,7 @@ Public Class frmRiskConfiguration
         Dim myRiskCriteriaProperties As frmRiskCriteriaProperties = New frmRiskCriteriaProperties(RiskCriteria, mSystemConfiguration)
 
         myRiskCriteriaProperties.ShowDialog(Me)
+        myRiskCriteriaProperties.Dispose()
         LoadTreeView()
     End Sub
 
@@ -317,6 +325,7 @@ Public Class frmRiskConfiguration
         If Not IsNothing(mRiskArea) Then
             Dim frmAssessment As frmRiskAssessmentList = New frmRiskAssessmentList(mRiskArea, mSystemConfiguration)
             frmAssessment.ShowDialog()
+            frmAssessment.Dispose()
         End If
     End Sub
 
@@ -369,6 +378,7 @@ Public Class frmRiskConfiguration
         ' Always configures the matrix for this form's area, whatever node is selected.
         Dim frmRiskMatrixChartConfiguration As frmRiskMatrixChartConfiguration = New frmRiskMatrixChartConfiguration(mSystemConfiguration, mRiskArea)
         frmRiskMatrixChartConfiguration.ShowDialog()
+        frmRiskMatrixChartConfiguration.Dispose()
     End Sub
 
     Private Sub RiskAssessmentReportFooterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RiskAssessmentReportFooterToolStripMenuItem.Click
@@ -381,6 +391,7 @@ Public Class frmRiskConfiguration
         document.ReadFromDatabase(param, "txt") 'Risk Assessment area with a text extension
         Dim DocumentForm As frmDocument = New frmDocument(document, mSystemConfiguration, mRiskArea)
         DocumentForm.ShowDialog()
+        DocumentForm.Dispose()
     End Sub
 
     Private Sub SelectSeverityChartToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -390,6 +401,7 @@ Public Class frmRiskConfiguration
     Private Sub ChangeSecurityModeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeSecurityModeToolStripMenuItem.Click
         Dim frmChangeSecurityMode As frmChangeSecurityMode = New frmChangeSecurityMode(mSystemConfiguration)
         frmChangeSecurityMode.ShowDialog()
+        frmChangeSecurityMode.Dispose()
     End Sub
 
     Private Sub UserManagerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UserManagerToolStripMenuItem.Click
