@@ -94,6 +94,13 @@ Public Class frmRiskCriteriaProperties
 
     End Sub
 
+    Private Sub frmRiskCriteriaProperties_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+
+        FontMicrosoftSanSerif8Bold.Dispose()
+        FontMicrosoftSanSerif8.Dispose()
+
+    End Sub
+
     ''' <summary>
     ''' Handles the CheckedChanged event of the InactiveCheckBox control.
     ''' </summary>
