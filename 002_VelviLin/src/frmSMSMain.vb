@@ -292,6 +292,7 @@ Public Class frmSMSMain
             rs.Open(sSQL, dbConnection)
         Catch ex
             MsgBox(ex.Message)
+            Exit Sub
         End Try
 
         Do Until rs.EOF
