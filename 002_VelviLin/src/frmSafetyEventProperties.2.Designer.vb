@@ -768,17 +768,17 @@ Partial Class frmSafetyEventProperties
         '
         'txtResolutionByPhoneNumber
         '
-        Me.txtResolutionByPhoneNumber.Location = New System.Drawing.Point(439, 13)
+        Me.txtResolutionByPhoneNumber.Location = New System.Drawing.Point(288, 13)
         Me.txtResolutionByPhoneNumber.Name = "txtResolutionByPhoneNumber"
-        Me.txtResolutionByPhoneNumber.Size = New System.Drawing.Size(142, 20)
-        Me.txtResolutionByPhoneNumber.TabIndex = 2
+        Me.txtResolutionByPhoneNumber.Size = New System.Drawing.Size(100, 20)
+        Me.txtResolutionByPhoneNumber.TabIndex = 1
         '
         'txtResolutionByEMail
         '
-        Me.txtResolutionByEMail.Location = New System.Drawing.Point(288, 13)
+        Me.txtResolutionByEMail.Location = New System.Drawing.Point(439, 13)
         Me.txtResolutionByEMail.Name = "txtResolutionByEMail"
-        Me.txtResolutionByEMail.Size = New System.Drawing.Size(100, 20)
-        Me.txtResolutionByEMail.TabIndex = 1
+        Me.txtResolutionByEMail.Size = New System.Drawing.Size(142, 20)
+        Me.txtResolutionByEMail.TabIndex = 2
         '
         'txtResolutionByTitle
         '
