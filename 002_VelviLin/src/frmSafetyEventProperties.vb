@@ -98,7 +98,7 @@ Partial Public Class frmSafetyEventProperties
     ''' </summary>
     Private Sub frmEventProperties_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Check to see if there are changes
-        If mEvent.HasChanged Then
+        If mEvent IsNot Nothing AndAlso mEvent.HasChanged Then
             ' Save Event - only prompt user in the future 
             Dim Response As MsgBoxResult = SaveRecord(True)
 
@@ -343,16 +343,21 @@ Partial Public Class frmSafetyEventProperties
     Private Sub LoadAreaListBox()
         ' This routine updates the listbox depending on the Area selected
         Dim rs As New Recordset
+        Dim cmd As New Command
         Dim SQL As String
+
+        ' Inactive areas are not listed, except the area a saved event already uses, so that
+        ' AreaComboBox.Text can still select it by name.
+        SQL = "SELECT * FROM SafetyArea WHERE Inactive=False OR SafetyAreaID=? ORDER BY Name"
+        cmd.ActiveConnection = dbConnection
+        cmd.CommandText = SQL
+        cmd.Parameters.Append(cmd.CreateParameter("SafetyAreaID", DataTypeEnum.adInteger, ParameterDirectionEnum.adParamInput, 4,
+            If(mEvent.SafetyEventID > 0, mEvent.SafetyArea.SafetyAreaID, 0)))
 
         ' Clear the current list box
         mAreaCollection.Clear()
 
-        ' Inactive areas are never listed. An event whose area is inactive therefore has no
-        ' matching name for AreaComboBox.Text to select.
-        SQL = "SELECT * FROM SafetyArea WHERE Inactive=False ORDER BY Name"
-
-        rs.Open(SQL, dbConnection)
+        rs.Open(cmd)
 
         While Not rs.EOF
             Dim Area As New cSafetyArea(dbConnection)
@@ -363,6 +368,7 @@ Partial Public Class frmSafetyEventProperties
             mAreaCollection.AddUnique(Area)
             rs.MoveNext()
         End While
+        rs.Close()
 
         ' point the combo file to the filenums collection
         AreaComboBox.DataSource = mAreaCollection
@@ -428,6 +434,7 @@ Partial Public Class frmSafetyEventProperties
                 End If
                 rs.MoveNext()
             End While
+            rs.Close()
 
             ' point the combo file to the filenumd collection
             CategoryComboBox.DataSource = Nothing
