@@ -83,6 +83,9 @@ Public Class frmSystemUserProperties
       Me.txbContact.NumberOfButtons = 0
       If mUser.ContactID > 0 Then
         Me.txbContact.TextBox.Text = CStr(mUser.ContactID)
+        Me.txbContact.Tag = mUser.ContactID
+      Else
+        Me.txbContact.Tag = Nothing
       End If
 
       If String.IsNullOrEmpty(mUser.LastUpdatedBy) Then
@@ -256,7 +259,7 @@ Public Class frmSystemUserProperties
   ''' <remarks></remarks>
   Private Sub cmdRemove_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRemove.Click
     Dim LstItem As ListViewItem
-    If Not (lstMemberOf.FocusedItem.Index = -1) And (mUser.UserID > 0) Then
+    If (Not lstMemberOf.FocusedItem Is Nothing) AndAlso (Not (lstMemberOf.FocusedItem.Index = -1) And (mUser.UserID > 0)) Then
       For Each LstItem In lstMemberOf.SelectedItems
         lstMemberOf.Items.Remove(LstItem)
         lstNotMemberOf.Items.Add(LstItem)
@@ -485,6 +488,7 @@ Public Class frmSystemUserProperties
       End If
     Catch ex As Exception
       MsgBox(ex.Message)
+      Return MsgBoxResult.Cancel
     End Try
     'even though we already saved the information to the database -
     'if we want to show any code values, because it is a combo box,
