@@ -194,8 +194,8 @@ Public Class cSystemUserCollection
             stat = False
         End Try
 
-        ' The flag is reset whether or not every save succeeded.
-        Me.HasChanged = False
+        ' The flag is reset only when every save succeeded.
+        If stat Then Me.HasChanged = False
         Return (stat)
 
     End Function
@@ -229,6 +229,7 @@ Public Class cSystemUserCollection
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, Nothing)
+            If (rs.State And ObjectStateEnum.adStateOpen) <> 0 Then rs.Close()
         End Try
 
         rs = Nothing
