@@ -53,10 +53,9 @@ Module modDatabaseUpgrade
 
                 ' Now make changes to the existing tables.
                 strSQL = "ALTER TABLE RiskCriteria" & vbCr
-                ' The ALTER statements from here to the Domain column have no Try of their own. A
-                ' failure jumps to the outer Catch, skips every later step and leaves
-                ' DatabaseVersion at 1. For example, adding Remarks to a table that already has it
-                ' does this.
+                ' Apart from the Remarks column, the ALTER statements from here to the Domain
+                ' column have no Try of their own. A failure jumps to the outer Catch, skips every
+                ' later step and leaves DatabaseVersion at 1.
                 strSQL = strSQL & " ALTER COLUMN Weight SINGLE" & vbCr
                 systemConfiguration.DatabaseConnection.Execute(strSQL, dbCnRowsAffected)
 
@@ -68,9 +67,13 @@ Module modDatabaseUpgrade
                 strSQL = strSQL & " ALTER COLUMN Weight SINGLE" & vbCr
                 systemConfiguration.DatabaseConnection.Execute(strSQL, dbCnRowsAffected)
 
-                strSQL = "ALTER TABLE RiskAssessmentDetail" & vbCr
-                strSQL = strSQL & " ADD COLUMN Remarks TEXT(250)" & vbCr
-                systemConfiguration.DatabaseConnection.Execute(strSQL, dbCnRowsAffected)
+                ' An earlier run may already have added Remarks, so a failure here is swallowed.
+                Try
+                    strSQL = "ALTER TABLE RiskAssessmentDetail" & vbCr
+                    strSQL = strSQL & " ADD COLUMN Remarks TEXT(250)" & vbCr
+                    systemConfiguration.DatabaseConnection.Execute(strSQL, dbCnRowsAffected)
+                Catch ex As Exception
+                End Try
 
                 strSQL = "ALTER TABLE SystemUser" & vbCr
                 strSQL = strSQL & " ALTER COLUMN Password TEXT(50)" & vbCr
