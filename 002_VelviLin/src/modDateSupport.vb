@@ -142,7 +142,7 @@ Module modDateSupport
         MilitaryTime = Trim(MilitaryTime)
         ' "1430" becomes "14:30" and "930" becomes "09:30". Any other length, or a value above
         ' 2359, returns the default Date.
-        If Val(MilitaryTime) <= 2359 Then
+        If Val(MilitaryTime) <= 2359 AndAlso Val(Right(MilitaryTime, 2)) <= 59 Then
             If Len(MilitaryTime) = 4 Then
                 TempDate = Mid(MilitaryTime, 1, 2) & ":" & Mid(MilitaryTime, 3, 2)
                 Return TimeValue(TempDate)
