@@ -96,7 +96,8 @@ Module modFormToFormEvents
         For Each frm In systemConfiguration.Forms
             If TypeOf frm Is frmIEPMain Then
                 frmIEPMain = CType(frm, frmIEPMain)
-                frmIEPMain.LoadAuditsListView(CType(frmIEPMain.SubcategoryListView.FocusedItem.Tag, cIEPCategory))
+                If frmIEPMain.SubcategoryListView.FocusedItem IsNot Nothing Then _
+                    frmIEPMain.LoadAuditsListView(CType(frmIEPMain.SubcategoryListView.FocusedItem.Tag, cIEPCategory))
             End If
 
 
