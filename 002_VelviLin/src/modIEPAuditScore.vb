@@ -11,7 +11,7 @@ Module modIEPAuditScore
         Dim sb2 As String
         Dim score As Single
 
-        If audit.Likelihood = cIEPAudit.eLikelihood.Unknown And audit.Severity = cIEPAudit.eSeverity.Unknown Then
+        If audit.Likelihood = cIEPAudit.eLikelihood.Unknown Or audit.Severity = cIEPAudit.eSeverity.Unknown Then
             color = Drawing.Color.Transparent
             text = ""
         Else
