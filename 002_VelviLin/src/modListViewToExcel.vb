@@ -99,6 +99,11 @@ Module modListViewToExcel
 
         rslt = Replace(Value, ":", "")
         rslt = Replace(rslt, "/", "-")
+        rslt = Replace(rslt, "\", "-")
+        rslt = Replace(rslt, "?", "")
+        rslt = Replace(rslt, "*", "")
+        rslt = Replace(rslt, "[", "(")
+        rslt = Replace(rslt, "]", ")")
 
 
         Return rslt
