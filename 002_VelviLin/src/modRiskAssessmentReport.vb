@@ -181,7 +181,7 @@ Module modRiskAssessmentReport
 
                         If RiskAssessment.Detail.Item(I).IsChecked Then
 
-                            .Cell(RowIndex, 0).RenderObject = CheckedBox
+                            .Cell(RowIndex, 0).RenderObject = NewCheckBoxImage(Doc, CheckedBox.Image)
 
 
                             .Cell(RowIndex, 4).RenderText.Style.Font = Arial8
@@ -190,7 +190,7 @@ Module modRiskAssessmentReport
                             ' prints "-5" and a value of "0". An unchecked item leaves both
                             ' columns blank.
                             If RiskAssessment.Detail.Item(I).HazardRemoved Then
-                                .Cell(RowIndex, 3).RenderObject = CheckedBox
+                                .Cell(RowIndex, 3).RenderObject = NewCheckBoxImage(Doc, CheckedBox.Image)
                                 .Cell(RowIndex, 3).RenderText.Text = "-" & RiskAssessment.Detail.Item(I).Weight
 
                                 .Cell(RowIndex, 4).RenderText.Text = "0"
@@ -199,7 +199,7 @@ Module modRiskAssessmentReport
                             End If
 
                         Else
-                            .Cell(RowIndex, 0).RenderObject = UnCheckedBox
+                            .Cell(RowIndex, 0).RenderObject = NewCheckBoxImage(Doc, UnCheckedBox.Image)
                         End If
                         I += 1
 
@@ -228,6 +228,12 @@ Module modRiskAssessmentReport
 
     End Function
 
+
+    Private Function NewCheckBoxImage(ByRef Doc As C1PrintDocument, ByVal Image As System.Drawing.Image) As RenderImage
+        Dim R As New RenderImage(Doc)
+        R.Image = Image
+        Return R
+    End Function
 
     Private Function PrintHeader(ByRef Doc As C1PrintDocument, ByRef SysConfig As cSystemConfiguration, ByRef RiskAssessment As cRiskAssessment) As RenderTable
         Dim T As New RenderTable(Doc)
