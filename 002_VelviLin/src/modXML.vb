@@ -565,6 +565,8 @@ Module modXML
 
                             If riskAssessment.SaveToDatabase = dcRiskAssessment.SaveStatus.NewRecordSave Then
                             Else
+                                MsgBox("There is a problem with the imported Risk Assessment")
+                                Exit Sub
                             End If
 
                         End If
@@ -788,11 +790,13 @@ Module modXML
             End With
 
             If ofdOpenFileDialog.ShowDialog = DialogResult.OK Then
-                ReadFromIEPDataFile(ofdOpenFileDialog.FileName, systemConfiguration, False)
+                ReadFromIEPDataFile(ofdOpenFileDialog.FileName, systemConfiguration, QuietMode)
             End If
 
         Catch exc As Exception
-            MsgBox(exc.Message)
+            If Not QuietMode Then
+                MsgBox(exc.Message)
+            End If
         End Try
 
     End Sub
