@@ -118,8 +118,8 @@ Public Class cIEPCategoryCollection
             anError = False
         End Try
 
-        'Everything has been saved (even if it didn't work)
-        HasChanged = False
+        'Everything has been saved (only cleared when it worked)
+        If anError Then HasChanged = False
         Return anError
     End Function
 

@@ -181,8 +181,8 @@ Partial Public Class cRiskAssessment
             ' after the base save, so the details get the ID as it stands after saving.
             Detail.SaveToDatabase(MyBase.RiskAssessmentID)
         End If
-        ' The flag is cleared even when the save returned SaveFailed.
-        HasChanged = False
+        ' The flag is cleared only when the save did not return SaveFailed.
+        If saveReturn <> SaveStatus.SaveFailed Then HasChanged = False
         Return saveReturn
     End Function
 

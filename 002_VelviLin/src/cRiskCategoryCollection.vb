@@ -66,7 +66,7 @@ Public Class cRiskCategoryCollection
 
     ''' <summary>
     ''' And keeps saving after a failure. Unlike the detail list, this does not force the flag of
-    ''' each item. The collection flag is cleared even on failure.
+    ''' each item. The collection flag is cleared only when every save succeeded.
     ''' </summary>
     Function SaveToDatabase() As Boolean
 
@@ -82,7 +82,7 @@ Public Class cRiskCategoryCollection
             res = False
         End Try
 
-        HasChanged = False
+        If res Then HasChanged = False
 
         Return res
     End Function

@@ -590,10 +590,11 @@ Public Class dcIEPAudit
             SaveToDatabase = SaveStatus.SaveFailed
         End Try
 
-        ' HasChanged is cleared on every path past the early exit. That includes SaveCanceled and
-        ' SaveFailed, where nothing was written. A retry then returns NoChangesNothingSaved until
-        ' a setter changes a value or the caller sets HasChanged to True.
-        Me.HasChanged = False
+        ' HasChanged is cleared after a save. SaveCanceled and SaveFailed, where nothing was
+        ' written, leave it set, so the edits can still be saved later.
+        If SaveToDatabase <> SaveStatus.SaveFailed And SaveToDatabase <> SaveStatus.SaveCanceled Then
+            Me.HasChanged = False
+        End If
 
         iEPAuditRS = Nothing
 
