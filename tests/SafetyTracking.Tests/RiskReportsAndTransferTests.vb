@@ -77,6 +77,38 @@ Public Class RiskReportsAndTransferTests
     End Sub
 
     ''' <summary>
+    ''' R4: an assessment dated the first day of the reports' first month is counted in that month
+    ''' by Risk Breakdown by Month and Risk Bracket Percentages.
+    ''' </summary>
+    <Test>
+    Public Sub ReportsCountAnAssessmentOnTheFirstDayOfTheirRange()
+        Dim config As cSystemConfiguration = Nothing
+        Dim list As frmRiskAssessmentList = RiskAssessmentTests.OpenList(config)
+        list.NewToolStripButton.PerformClick()
+        Dim form As frmRiskAssessment = Application.OpenForms.OfType(Of frmRiskAssessment)().Single()
+        form.DescriptionTextBox.Text = "Trip 86"
+        Dim first As Date = Today.AddDays(1 - Today.Day).AddMonths(-11)
+        form.dtpUserDate1.Value = first
+        form.SaveToolStripButton.PerformClick()
+        Dim month As String = first.ToString("yyyyMM")
+
+        Dim count As Object = Nothing
+        Using RiskAssessmentTests.WhenOpen(Of frmRiskBreakdownReport)(
+            Sub(f)
+                count = f.ReportDataGridView.Rows(0).Cells(month).Value
+                f.Close()
+            End Sub)
+            list.MonthlyComparisonToolStripMenuItem.PerformClick()
+        End Using
+        Assert.AreEqual("1", CStr(count))
+
+        list.MonthlyRiskPercentageByBracketToolStripMenuItem.PerformClick()
+        Dim percentages As frmRiskCategoryPercentageReport = Application.OpenForms.OfType(Of frmRiskCategoryPercentageReport)().Single()
+        Assert.AreEqual("100%", percentages.ReportDataGridView.Rows(0).Cells(month).Value)
+        RiskAssessmentTests.CloseAll()
+    End Sub
+
+    ''' <summary>
     ''' R5: File > Export writes the area's assessments and configuration to XML, and File >
     ''' Import brings them into another data file: the entered assessment with its ticked line and
     ''' remarks, a seeded assessment that file had lost, and a new criterion, without asking about

@@ -94,6 +94,36 @@ Public Class SafetyEventTests
     End Sub
 
     ''' <summary>
+    ''' A saved event reopens with what it holds: a description longer than one 16 K read, and its
+    ''' area after that area was made inactive.
+    ''' </summary>
+    <Test>
+    Public Sub ReopenedEventKeepsALongDescriptionAndAnInactiveArea()
+        Dim config As cSystemConfiguration = TestSupport.LicensedDataFile()
+        Dim open As Func(Of frmSafetyEventProperties) =
+            Function()
+                Dim sample As New cSafetyEvent(config.DatabaseConnection)
+                sample.ReadFromDatabase(1)
+                Dim dialog As New frmSafetyEventProperties(config)
+                dialog.LoadEvent(sample)
+                dialog.Show()
+                Return dialog
+            End Function
+        Dim text As String = String.Join(" ", Enumerable.Repeat("Fuel spilled on the ramp.", 1000))
+        Dim f As frmSafetyEventProperties = open()
+        Dim area As String = f.AreaComboBox.Text
+        f.rtfWhatHappened.Text = text
+        f.SaveToolStripButton.PerformClick()
+        f.Close()
+        config.DatabaseConnection.Execute("UPDATE SafetyArea SET Inactive=True WHERE SafetyAreaID=1")
+
+        f = open()
+        Assert.AreEqual(area, f.AreaComboBox.Text)
+        Assert.AreEqual(text, f.rtfWhatHappened.Text)
+        f.Close()
+    End Sub
+
+    ''' <summary>
     ''' Runs the action on the event dialog with this title once it is shown (modal dialogs block the
     ''' caller).
     ''' </summary>
