@@ -30,7 +30,7 @@ Public Class IEPTests
     End Function
 
     ''' <summary>
-    ''' Job I1: areas, an area's audit specifics, its yearly summary and audits, a specific opened by
+    ''' Areas, an area's audit specifics, its yearly summary and audits, a specific opened by
     ''' double-click, and the audits exported to Excel.
     ''' </summary>
     <Test>
@@ -57,7 +57,7 @@ Public Class IEPTests
     End Sub
 
     ''' <summary>
-    ''' Job I2: a new audit in an area whose specific the first area does not offer, its leader,
+    ''' A new audit in an area whose specific the first area does not offer, its leader,
     ''' risk score and colour, spell check and save; then edited (it keeps its specific) and printed;
     ''' then on the 1 to 10 chart given Category E, which it shows with its score when reopened.
     ''' </summary>
@@ -113,7 +113,7 @@ Public Class IEPTests
     End Sub
 
     ''' <summary>
-    ''' Job I3: an area renamed and one added in the areas grid, a specific added and one deleted
+    ''' An area renamed and one added in the areas grid, a specific added and one deleted
     ''' with its links, and links between areas and specifics changed.
     ''' </summary>
     <Test>

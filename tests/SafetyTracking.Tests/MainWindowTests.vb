@@ -21,7 +21,7 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' S2: the area picks the categories, and area and category filter the yearly summary and the
+    ''' The area picks the categories, and area and category filter the yearly summary and the
     ''' events, a missing reporter showing as "(not recorded)" and an open event as "(open)".
     ''' </summary>
     <Test>
@@ -49,7 +49,7 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' S2: an area with fewer categories than the last category chosen, and Edit Areas making the
+    ''' An area with fewer categories than the last category chosen, and Edit Areas making the
     ''' chosen area inactive, still leave an item selected that the lists below follow.
     ''' </summary>
     <Test>
@@ -83,7 +83,7 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' S4: a new area typed into the grid's new row (once left blank), a renamed and an
+    ''' A new area typed into the grid's new row (once left blank), a renamed and an
     ''' inactivated area and a new category are saved by OK, a new link is saved by the link
     ''' window, and the main window's lists follow once its menu items have run.
     ''' </summary>
@@ -126,7 +126,7 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' S5: both exports go through CreateObject("Excel.Application"), which writes each list as
+    ''' Both exports go through CreateObject("Excel.Application"), which writes each list as
     ''' its sheet to the Documents folder, and end with the program's message.
     ''' </summary>
     <Test>
@@ -151,7 +151,7 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' S6: Select Data File stores the confirmed file for the next start; the chart chosen is
+    ''' Select Data File stores the confirmed file for the next start; the chart chosen is
     ''' stored and preselected; About shows the licensee and data file; Edit License shows the
     ''' licence, stores the contact details, is refused by the service and keeps its Close button.
     ''' </summary>

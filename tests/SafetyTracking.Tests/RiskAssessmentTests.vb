@@ -1,7 +1,7 @@
 Imports System.Threading
 
 ''' <summary>
-''' Jobs R1 to R3 of the Risk Assessment program: its list, its assessments and its configuration,
+''' The Risk Assessment program's list, its assessments and its configuration,
 ''' each behind the licence check on a new data file, as the program's start opens them.
 ''' </summary>
 <TestFixture, Apartment(ApartmentState.STA)>
@@ -52,7 +52,7 @@ Public Class RiskAssessmentTests
     End Sub
 
     ''' <summary>
-    ''' R1: the list shows the last 60 days until the view is widened, Search finds an assessment
+    ''' The list shows the last 60 days until the view is widened, Search finds an assessment
     ''' by text within the area's date range and a double-click opens it, and Help opens About,
     ''' Contact and License Information.
     ''' </summary>
@@ -89,7 +89,7 @@ Public Class RiskAssessmentTests
     End Sub
 
     ''' <summary>
-    ''' R2: a new assessment scores the ticked criteria less the removed hazards in its bracket's
+    ''' A new assessment scores the ticked criteria less the removed hazards in its bracket's
     ''' colour, saves with its lines and remarks, asks before overwriting a change saved elsewhere,
     ''' prints with the report footer, and is deleted from the list.
     ''' </summary>
@@ -139,7 +139,7 @@ Public Class RiskAssessmentTests
     End Sub
 
     ''' <summary>
-    ''' R3: from File > Configuration the tree shows the area's categories; the risk matrix chosen
+    ''' From File > Configuration the tree shows the area's categories; the risk matrix chosen
     ''' for the area sets the scale a new criterion's weight is checked against; a new category and
     ''' criterion, the area's first bracket and the report footer are saved.
     ''' </summary>

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Threading
 
 ''' <summary>
-''' Jobs R4 and R5 of the Risk Assessment program: its reports, its XML export and import, and its
+''' The Risk Assessment program's reports, its XML export and import, and its
 ''' Support menu, behind the licence check on new data files.
 ''' </summary>
 <TestFixture, Apartment(ApartmentState.STA)>
@@ -36,7 +36,7 @@ Public Class RiskReportsAndTransferTests
     End Class
 
     ''' <summary>
-    ''' R4: with an entered assessment of score 3 beside the seeded ones of score 1, Risk Breakdown
+    ''' With an entered assessment of score 3 beside the seeded ones of score 1, Risk Breakdown
     ''' by Month counts them by bracket and month and previews the monthly average, Risk Bracket
     ''' Percentages gives the month's share, and Average Risk by Month previews the overall average.
     ''' </summary>
@@ -77,7 +77,7 @@ Public Class RiskReportsAndTransferTests
     End Sub
 
     ''' <summary>
-    ''' R4: an assessment dated the first day of the reports' first month is counted in that month
+    ''' An assessment dated the first day of the reports' first month is counted in that month
     ''' by Risk Breakdown by Month and Risk Bracket Percentages.
     ''' </summary>
     <Test>
@@ -109,7 +109,7 @@ Public Class RiskReportsAndTransferTests
     End Sub
 
     ''' <summary>
-    ''' R5: File > Export writes the area's assessments and configuration to XML, and File >
+    ''' File > Export writes the area's assessments and configuration to XML, and File >
     ''' Import brings them into another data file: the entered assessment with its ticked line and
     ''' remarks, a seeded assessment that file had lost, and a new criterion, without asking about
     ''' the licensee. Importing into the file that exported is recognised as the same database.

@@ -4,7 +4,7 @@ Imports System.Threading
 Public Class SafetyEventTests
 
     ''' <summary>
-    ''' Job S3 from the main window behind the licence check, on the 1 to 10 chart: Edit Event opens
+    ''' Events from the main window behind the licence check, on the 1 to 10 chart: Edit Event opens
     ''' the sample event, its New button opens a dialog on a new event whose fields are set and
     ''' saved; the lists show it; Edit Event reads every field back, the score and the printed
     ''' report; Delete Event removes it.

@@ -2,7 +2,7 @@ Imports System.Security.Principal
 Imports System.Threading
 
 ''' <summary>
-''' Job S7, users and security: the login in each security mode, Change Security Mode, the user
+''' Users and security: the login in each security mode, Change Security Mode, the user
 ''' manager, user properties, the countersign and the main window's rights.
 ''' </summary>
 <TestFixture, Apartment(ApartmentState.STA)>

@@ -5,7 +5,7 @@ Imports System.Threading
 Public Class StartTests
 
     ''' <summary>
-    ''' Job S1: the start offers to select another data file when the stored one's folder is gone.
+    ''' The start offers to select another data file when the stored one's folder is gone.
     ''' Then step by step as modMain joins them: a missing data file is created and opened, the
     ''' anonymous login of a new file succeeds, registration and the licence are refused by the
     ''' service, the file is at version 2, and behind the licence check the main window lists the
