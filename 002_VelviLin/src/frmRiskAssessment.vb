@@ -923,7 +923,7 @@ Public Class frmRiskAssessment
 
             ' Holds the last row whose help text was set, so moving within one row does not call
             ' SetToolTip again. As a Static local it keeps its value between calls.
-            Static s_FramesInQueue As Integer = 0
+            Static s_LastHelpRow As Integer = 0
 
             ' This is the sum of all column widths. The mouse to the right of the last column is
             ' outside every cell, so nothing changes there.
@@ -934,7 +934,7 @@ Public Class frmRiskAssessment
 
             If e.X > x Then Exit Sub
 
-            If s_FramesInQueue = C1FlexGrid.MouseRow Then Exit Sub
+            If s_LastHelpRow = C1FlexGrid.MouseRow Then Exit Sub
             ' Help text is looked up through column 0, which every detail row carries. Category
             ' rows have no detail there and turn the tooltip off.
             If Not IsNothing(C1FlexGrid.GetUserData(C1FlexGrid.MouseRow, 0)) Then
@@ -942,11 +942,11 @@ Public Class frmRiskAssessment
                 If Not IsNothing(selectedDetail) Then
                     ToolTip.Active = True
                     ToolTip.SetToolTip(C1FlexGrid, selectedDetail.RiskCriteria.Help)
-                    s_FramesInQueue = C1FlexGrid.MouseRow
+                    s_LastHelpRow = C1FlexGrid.MouseRow
                 End If
             Else
                 ToolTip.Active = False
-                s_FramesInQueue = C1FlexGrid.MouseRow
+                s_LastHelpRow = C1FlexGrid.MouseRow
             End If
 
         Catch ex As Exception
