@@ -1,4 +1,0 @@
-Partial Class frmSafetyEventProperties
-    Inherits System.Windows.Forms.Form
-
-End Class
