@@ -1,5 +1,5 @@
 ' Stands in for the vendor's licence and version SOAP web service (namespace http://tempuri.org/)
-' that the proxies in 002_VelviLin/src/localhost/Reference*.vb call. It always refuses licences:
+' that the proxies in VelviLin/src/localhost/Reference*.vb call. It always refuses licences:
 ' registration gives 0, validation gives a licence whose DropDead has passed, no licensee is
 ' registered; the version check finds no newer version; pop-up pages are empty.
 ' Usage: LicenseService.exe [port]   (default 8642; listens on 127.0.0.1, any path; runs until killed)
