@@ -49,7 +49,7 @@ Module modMain
          End Try
          ' A State of 1 means the connection is open. If the open failed, only the message is
          ' shown and start-up ends without the main window.
-         If dbConnection.State = 1 Then
+         If dbConnection.State = ADODB.ObjectStateEnum.adStateOpen Then
             If VelviLin.frmLogin.TryLogin(mSystemConfiguration) = Windows.Forms.DialogResult.No Then
                Exit Sub
             End If

@@ -22,13 +22,13 @@ Public Class cRiskArea
 #Region "Methods"
 
   Public Overloads Function ReadFromDatabase(ByVal dbRiskAreaID As Long) As Boolean
-    ' Returns True when the base read reports a non-zero result, otherwise the default False.
-    If MyBase.ReadFromDatabase(dbRiskAreaID) <> 0 Then Return True
+    ' Returns True when the base read does not fail, otherwise the default False.
+    If MyBase.ReadFromDatabase(dbRiskAreaID) <> ReadStatus.ReadFailed Then Return True
   End Function
 
   Public Overloads Function SaveToDatabase(ByVal dbRiskAreaID As Long) As Boolean
-    ' True only when the base save reports more than zero.
-    If SaveToDatabase() > 0 Then Return True
+    ' True only when the base save does not fail.
+    If SaveToDatabase() > SaveStatus.SaveFailed Then Return True
   End Function
 
 #End Region

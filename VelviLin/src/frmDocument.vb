@@ -98,9 +98,9 @@ Public Class frmDocument
                     ' across explicitly.
                     mOriginalDocument.HasChanged = mDocument.HasChanged
                     results = mOriginalDocument.SaveToDatabase()
-                    ' Only a status above 1 commits. Any other returned status rolls the
+                    ' Only a status above SaveCanceled commits. Any other returned status rolls the
                     ' transaction back.
-                    If results > 1 Then
+                    If results > dcDocument.SaveStatus.SaveCanceled Then
                         mOriginalDocument.dbConnection.CommitTrans()
                         ' The working copy is reloaded from the original so it shows the values as
                         ' they stand after the save.

@@ -625,7 +625,7 @@ Public Class frmRiskAssessment
         sSQL += "WHERE RiskAreaID=" & CStr(mRiskAssessment.RiskAreaID) & Chr(13)
         sSQL += "AND UserText1 IS NOT NULL" & Chr(13)
         sSQL += "ORDER BY UserText1"
-        rs.Open(sSQL, mRiskAssessment.dbConnection, -1, -1)
+        rs.Open(sSQL, mRiskAssessment.dbConnection, CursorTypeEnum.adOpenUnspecified, LockTypeEnum.adLockUnspecified)
         UserTextComboBox.Items.Clear()
         While Not rs.EOF
             UserTextComboBox.Items.Add(rs.Fields("UserText1").Value)
@@ -802,9 +802,8 @@ Public Class frmRiskAssessment
         sSQL += "ORDER BY UserText1" & Chr(13)
 
         Dim rs As New ADODB.Recordset
-        ' A value of -1 for cursor and lock type is ADO's unspecified value, which leaves the
-        ' choice to the provider.
-        rs.Open(sSQL, mRiskAssessment.dbConnection, -1, -1)
+        ' ADO's unspecified cursor and lock types leave the choice to the provider.
+        rs.Open(sSQL, mRiskAssessment.dbConnection, CursorTypeEnum.adOpenUnspecified, LockTypeEnum.adLockUnspecified)
         UserTextComboBox.Items.Clear()
         While Not rs.EOF
             UserTextComboBox.Items.Add(rs.Fields("UserText1").Value)

@@ -472,7 +472,7 @@ Public Class frmRiskAssessmentList
         Catch ex As Exception
             Me.UseWaitCursor = False
             MsgBox(ex.Message)
-            If mSystemConfiguration.DatabaseConnection.State <> 1 Then
+            If mSystemConfiguration.DatabaseConnection.State <> ADODB.ObjectStateEnum.adStateOpen Then
                 mSystemConfiguration.DatabaseConnection.Open()
             End If
         End Try

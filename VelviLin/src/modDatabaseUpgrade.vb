@@ -36,7 +36,7 @@ Module modDatabaseUpgrade
         Try
             ' A State of 1 is adStateOpen. WasOpen is True only when this sub opened the
             ' connection, so the Close at the end never closes a connection the caller opened.
-            If systemConfiguration.DatabaseConnection.State <> 1 Then
+            If systemConfiguration.DatabaseConnection.State <> ObjectStateEnum.adStateOpen Then
                 dbCnString = "driver=" _
                     & "Microsoft Access Driver (*.mdb);uid=;pwd=" _
                     & systemConfiguration.DSNPassword _
