@@ -284,7 +284,7 @@ Public Class cRiskAssessmentCollection
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally
-            If (rst.State And CInt(ObjectStateEnum.adStateOpen)) <> 0 Then rst.Close()
+            If (rst.State And ObjectStateEnum.adStateOpen) <> 0 Then rst.Close()
         End Try
         rst = Nothing
         ' Loaded rows are not unsaved edits, so the flag is cleared on success and on failure.
@@ -333,7 +333,7 @@ Public Class cRiskAssessmentCollection
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally
-            If (rst.State And CInt(ObjectStateEnum.adStateOpen)) <> 0 Then rst.Close()
+            If (rst.State And ObjectStateEnum.adStateOpen) <> 0 Then rst.Close()
         End Try
         rst = Nothing
         Me.HasChanged = False

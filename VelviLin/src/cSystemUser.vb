@@ -183,7 +183,7 @@ Public Class cSystemUser
         End Try
 
         'update cache
-        If (rs.State And CInt(ObjectStateEnum.adStateOpen)) <> 0 Then rs.Close()
+        If (rs.State And ObjectStateEnum.adStateOpen) <> 0 Then rs.Close()
         rs = Nothing
         mFeatureSecurity.dbUserID = userID
         mFeatureSecurity.FeatureName = featureName
