@@ -165,10 +165,7 @@ Public Class dcDocument
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "dcDocument.SaveToDatabase")
             SaveToDatabase = SaveStatus.SaveFailed
-            If documentRS.State <> ObjectStateEnum.adStateClosed Then
-                If documentRS.EditMode <> EditModeEnum.adEditNone Then documentRS.CancelUpdate()
-                documentRS.Close()
-            End If
+            CloseRecordset(documentRS)
         End Try
         ' HasChanged is cleared only after a completed save; failed and canceled saves keep it
         ' set so a later call tries again.

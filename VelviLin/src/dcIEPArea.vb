@@ -97,10 +97,7 @@ Public Class dcIEPArea
         Catch excError As Exception
             MsgBox(excError.Message, MsgBoxStyle.Critical, "dcIEPArea.SaveToDatabase")
             SaveToDatabase = SaveStatus.SaveFailed
-            If IEPAreaRS.State = ADODB.ObjectStateEnum.adStateOpen Then
-                If IEPAreaRS.EditMode <> ADODB.EditModeEnum.adEditNone Then IEPAreaRS.CancelUpdate()
-                IEPAreaRS.Close()
-            End If
+            CloseRecordset(IEPAreaRS)
         End Try
         ' This is cleared only when the save did not fail. Until a field changes again,
         ' further saves return NoChangesNothingSaved.

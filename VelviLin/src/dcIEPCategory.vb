@@ -138,16 +138,6 @@ Public Class dcIEPCategory
         rs = Nothing
     End Function
 
-    Private Sub CloseRecordset(ByVal rs As ADODB.Recordset)
-        Try
-            If rs.State = ObjectStateEnum.adStateOpen Then
-                If rs.EditMode <> EditModeEnum.adEditNone Then rs.CancelUpdate()
-                rs.Close()
-            End If
-        Catch
-        End Try
-    End Sub
-
     ''' <summary>
     ''' Reads only the current row and neither moves nor closes the recordset, which stays with the
     ''' caller. An empty recordset resets every field to new-record defaults.

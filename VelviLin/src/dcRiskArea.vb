@@ -212,10 +212,7 @@ Public Class dcRiskArea
             ' another call tries the save again.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "dcRiskArea.SaveToDatabase")
             SaveToDatabase = SaveStatus.SaveFailed
-            If rs.State = ADODB.ObjectStateEnum.adStateOpen Then
-               If rs.EditMode <> ADODB.EditModeEnum.adEditNone Then rs.CancelUpdate()
-               rs.Close()
-            End If
+            CloseRecordset(rs)
          End Try
          If SaveToDatabase <> SaveStatus.SaveFailed Then Me.HasChanged = False
          rs = Nothing

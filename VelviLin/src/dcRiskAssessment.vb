@@ -281,10 +281,7 @@ Public Class dcRiskAssessment
         Catch ex
             MsgBox(ex.Message, MsgBoxStyle.Critical, "dcRiskAssessment.SaveToDatabase")
             SaveToDatabase = SaveStatus.SaveFailed
-            If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then
-                If rs.EditMode <> ADODB.EditModeEnum.adEditNone Then rs.CancelUpdate()
-                rs.Close()
-            End If
+            CloseRecordset(rs)
         End Try
         If SaveToDatabase <> SaveStatus.SaveFailed Then HasChanged = False
         rs = Nothing

@@ -159,10 +159,7 @@ Public Class dcRiskAssessmentDetail
         Catch ex
             MsgBox(ex.Message, MsgBoxStyle.Critical, "dcRiskAssessmentDetail.SaveToDatabase")
             status = SaveStatus.SaveFailed
-            If (rs.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
-                If rs.EditMode <> ADODB.EditModeEnum.adEditNone Then rs.CancelUpdate()
-                rs.Close()
-            End If
+            CloseRecordset(rs)
         End Try
         ' changes saved to database.  Reset the has changed property.
         If status <> SaveStatus.SaveFailed Then HasChanged = False

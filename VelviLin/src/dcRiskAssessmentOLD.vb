@@ -248,15 +248,7 @@ Public Class dcRiskAssessmentOLD
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "dcRiskAssessment.SaveToDatabase")
             status = SaveStatus.SaveFailed
-            Try
-                If (RiskAssessmentRS.State And ObjectStateEnum.adStateOpen) <> 0 Then
-                    If RiskAssessmentRS.EditMode <> EditModeEnum.adEditNone Then
-                        RiskAssessmentRS.CancelUpdate()
-                    End If
-                    RiskAssessmentRS.Close()
-                End If
-            Catch
-            End Try
+            CloseRecordset(RiskAssessmentRS)
         End Try
         ' Runs after success, cancel and failure alike, so HasChanged is False whenever this
         ' returns.

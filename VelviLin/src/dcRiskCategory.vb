@@ -121,13 +121,7 @@ Public Class dcRiskCategory
         Catch excep As Exception
             MsgBox(excep.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "dcRiskCategory.SaveToDatabase")
             SaveToDatabase = SaveStatus.SaveFailed
-            Try
-                If RiskCategoryRS.State <> ADODB.ObjectStateEnum.adStateClosed Then
-                    If RiskCategoryRS.EditMode <> ADODB.EditModeEnum.adEditNone Then RiskCategoryRS.CancelUpdate()
-                    RiskCategoryRS.Close()
-                End If
-            Catch
-            End Try
+            CloseRecordset(RiskCategoryRS)
         End Try
 
         ' Runs only after a successful save, so a failed save keeps the flag and the edits stay

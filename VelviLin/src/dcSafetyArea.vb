@@ -125,10 +125,7 @@ Public Class dcSafetyArea
         Catch ex As System.Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "dcSafetyArea.SaveToDatabase")
             returnStatus = SaveStatus.SaveFailed
-            If (dbsafetyAreaRS.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
-                If dbsafetyAreaRS.EditMode <> ADODB.EditModeEnum.adEditNone Then dbsafetyAreaRS.CancelUpdate()
-                dbsafetyAreaRS.Close()
-            End If
+            CloseRecordset(dbsafetyAreaRS)
         End Try
         ' This is cleared only after a successful save. Until a property changes again,
         ' another call returns NoChangesNothingSaved.

@@ -107,10 +107,7 @@ Public Class dcSafetyAreaOLD
         Catch ex As System.Exception
             MsgBox(ex.Message)
             SaveToDatabase = False
-            If dbAreaRS.State = ADODB.ObjectStateEnum.adStateOpen Then
-                If dbAreaRS.EditMode <> ADODB.EditModeEnum.adEditNone Then dbAreaRS.CancelUpdate()
-                dbAreaRS.Close()
-            End If
+            CloseRecordset(dbAreaRS)
         End Try
         dbAreaRS = Nothing
 

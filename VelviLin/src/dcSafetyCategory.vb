@@ -105,10 +105,7 @@ Public Class dcSafetyCategory
             dbAreaRS.Close()
 
         Catch ex As System.Exception
-            If dbAreaRS.State = ADODB.ObjectStateEnum.adStateOpen Then
-                If dbAreaRS.EditMode <> ADODB.EditModeEnum.adEditNone Then dbAreaRS.CancelUpdate()
-                dbAreaRS.Close()
-            End If
+            CloseRecordset(dbAreaRS)
             MsgBox(ex.Message)
             SaveToDatabase = False
         End Try

@@ -543,7 +543,7 @@ Public Class dcSafetyEvent
             ' Failures are shown to the user here and reported as SaveFailed. Nothing is rethrown.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "dcSafetyEvent.SaveToDatabase")
             returnVal = SaveStatus.SaveFailed
-            CloseRecordsetIfOpen(safetyEventRS)
+            CloseRecordset(safetyEventRS)
         End Try
 ' Reached by normal completion, by the canceled path through GoTo, and after a caught exception.
 SaveSafetyEventCleanUp:
@@ -592,7 +592,7 @@ SaveSafetyEventCleanUp:
         Catch ex As Exception
             MsgBox(ex.Message)
             returnVal = False
-            CloseRecordsetIfOpen(safetyEventRS)
+            CloseRecordset(safetyEventRS)
         End Try
 DeleteSafetyEventCleanUp:
         Me.HasChanged = False
@@ -2397,18 +2397,6 @@ DeleteSafetyEventCleanUp:
         If mWhatHappened.Value <> SafetyEvent.WhatHappened Then
             returnVal += "What Happened: " & mWhatHappened.Value & " <> " & SafetyEvent.WhatHappened & vbCrLf
         End If
-    End Sub
-
-    Private Sub CloseRecordsetIfOpen(ByVal rs As ADODB.Recordset)
-        If rs Is Nothing OrElse rs.State = ADODB.ObjectStateEnum.adStateClosed Then Return
-        Try
-            If rs.EditMode <> ADODB.EditModeEnum.adEditNone Then rs.CancelUpdate()
-        Catch
-        End Try
-        Try
-            rs.Close()
-        Catch
-        End Try
     End Sub
 
     ''' <summary>

@@ -578,13 +578,7 @@ Public Class dcSafetyEventOLD
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "dcSafetyEvent.SaveToDatabase")
             SaveToDatabase = dcSafetyEventOLD.SaveStatus.CallFailed
-            Try
-                If SafetyEventRS.State <> ADODB.ObjectStateEnum.adStateClosed Then
-                    If SafetyEventRS.EditMode <> ADODB.EditModeEnum.adEditNone Then SafetyEventRS.CancelUpdate()
-                    SafetyEventRS.Close()
-                End If
-            Catch
-            End Try
+            CloseRecordset(SafetyEventRS)
         End Try
 
         ' set current state to unchanged

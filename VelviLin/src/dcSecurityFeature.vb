@@ -142,10 +142,7 @@ Public Class dcSecurityFeature
             Catch ex
                 MsgBox(ex.Message(), MsgBoxStyle.Critical, "dcSecurityFeature.SaveToDatabase")
                 saveStat = SaveStatus.SaveFailed
-                If (securityFeatureRS.State And ObjectStateEnum.adStateOpen) <> 0 Then
-                    If securityFeatureRS.EditMode <> EditModeEnum.adEditNone Then securityFeatureRS.CancelUpdate()
-                    securityFeatureRS.Close()
-                End If
+                CloseRecordset(securityFeatureRS)
             End Try
             If saveStat <> SaveStatus.SaveFailed Then HasChanged = False
         End If

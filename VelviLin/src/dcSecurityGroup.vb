@@ -26,17 +26,6 @@ Public Class dcSecurityGroup
     Private Sub CauseClassDataChangedEvent()
         RaiseEvent ClassDataChanged(mClassDataHasChanged)
     End Sub
-    Private Sub CloseRecordset(ByVal rs As ADODB.Recordset)
-        Try
-            If (rs.State And ObjectStateEnum.adStateOpen) <> 0 Then
-                If rs.EditMode <> EditModeEnum.adEditNone Then
-                    rs.CancelUpdate()
-                End If
-                rs.Close()
-            End If
-        Catch
-        End Try
-    End Sub
     '------------------------------------------------------------------------------------------
     Public Sub New(ByRef dbCn As ADODB.Connection)
         MyBase.new()

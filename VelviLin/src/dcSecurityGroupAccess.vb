@@ -162,10 +162,7 @@ Public Class dcSecurityGroupAccess
                 '   Couldn't update the records
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "dcSecurityGroupAccess.SaveToDatabase")
                 SaveToDatabase = SaveStatus.SaveFailed
-                If securityGroupAccessRS.State = ADODB.ObjectStateEnum.adStateOpen Then
-                    If securityGroupAccessRS.EditMode <> ADODB.EditModeEnum.adEditNone Then securityGroupAccessRS.CancelUpdate()
-                    securityGroupAccessRS.Close()
-                End If
+                CloseRecordset(securityGroupAccessRS)
             End Try
 
         End If

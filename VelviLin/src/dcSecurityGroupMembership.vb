@@ -156,10 +156,7 @@ Public Class dcSecurityGroupMembership
                 '   Couldn't update the records
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "dcSecurityGroupMembership.SaveToDatabase")
                 SaveToDatabase = SaveStatus.SaveFailed
-                If (securityGroupMembershipRS.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
-                    If securityGroupMembershipRS.EditMode <> ADODB.EditModeEnum.adEditNone Then securityGroupMembershipRS.CancelUpdate()
-                    securityGroupMembershipRS.Close()
-                End If
+                CloseRecordset(securityGroupMembershipRS)
             End Try
 
         End If
