@@ -701,10 +701,7 @@ Public Class frmRiskAssessment
                         ' SetupForm rebuilds every control and the grid from mRiskAssessment and
                         ' clears HasChanged.
                         SetupForm()
-                        If wasChanged Then
-                            mRiskAssessment.HasChanged = True
-                            mRiskAssessment_ClassDataChanged(True)
-                        End If
+                        If wasChanged Then mRiskAssessment.HasChanged = True
                     End If
                 End If
             Catch ex As Exception
@@ -760,10 +757,7 @@ Public Class frmRiskAssessment
                         Dim wasChanged As Boolean = mRiskAssessment.HasChanged
                         mRiskAssessment.Detail.ReadFromDatabase(mRiskAssessment)
                         SetupForm()
-                        If wasChanged Then
-                            mRiskAssessment.HasChanged = True
-                            mRiskAssessment_ClassDataChanged(True)
-                        End If
+                        If wasChanged Then mRiskAssessment.HasChanged = True
                     End If
                 End If
             Catch ex As Exception
