@@ -39,7 +39,8 @@ Public Class frmAreaList
         If Not Me.mSystemConfiguration.SystemUser(cSecurityFeature.Feature.SafetyArea, _
             cSystemUser.Rights.Read) Then
 
-            ' Without read rights the table is never filled, so the grid stays empty.
+            ' Without read rights the table is never filled, and the empty grid takes no new rows.
+            DataGridView.ReadOnly = True
             Exit Sub
 
         End If
@@ -82,8 +83,12 @@ Public Class frmAreaList
             '   VS 2005
             Me.SafetyAreaTableAdapter.Connection.Close()
         Catch ex As Exception
-            ' The error is only shown; the form still closes and edits not yet saved are lost.
-            MsgBox(ex.Message)
+            ' Edits the database rejected stay if the user chooses to correct them.
+            If Not BitwiseSMSDataSet.HasChanges Then
+                MsgBox(ex.Message)
+            ElseIf MsgBox(ex.Message & vbCrLf & "Close without saving?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+                e.Cancel = True
+            End If
         End Try
     End Sub
 
@@ -100,7 +105,13 @@ Public Class frmAreaList
         DropBlankNewRows(BitwiseSMSDataSet.SafetyArea)
         ' Update writes only added, changed or deleted rows and then marks them unchanged, so the
         ' Update in FormClosing finds nothing left from this save.
-        SafetyAreaTableAdapter.Update(Me.BitwiseSMSDataSet.SafetyArea)
+        Try
+            SafetyAreaTableAdapter.Update(Me.BitwiseSMSDataSet.SafetyArea)
+        Catch ex As Exception
+            ' A rejected save keeps the form open with the edits, so they can be corrected.
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
         Me.Close()
 
     End Sub

@@ -40,7 +40,8 @@ Public Class frmCategoryList
         If Not Me.mSystemConfiguration.SystemUser(cSecurityFeature.Feature.SafetyCategory, _
             cSystemUser.Rights.Read) Then
 
-            ' Without read rights the table is never filled, so the grid stays empty.
+            ' Without read rights the table is never filled, and the empty grid takes no new rows.
+            DataGridView1.ReadOnly = True
             Exit Sub
 
         End If
@@ -81,7 +82,13 @@ Public Class frmCategoryList
         DropBlankNewRows(BitwiseSMSDataSet.SafetyCategory)
         ' This is the only save on this form; closing the window any other way leaves edits
         ' unsaved.
-        SafetyCategoryTableAdapter.Update(Me.BitwiseSMSDataSet.SafetyCategory)
+        Try
+            SafetyCategoryTableAdapter.Update(Me.BitwiseSMSDataSet.SafetyCategory)
+        Catch ex As Exception
+            ' A rejected save keeps the form open with the edits, so they can be corrected.
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
         Me.Close()
     End Sub
 

@@ -14,8 +14,9 @@ Public Class frmIEPAreaList
 
     Private Sub frmIEPAreaList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Without read rights the table is never filled and the grid stays empty.
+        ' Without read rights the table is never filled, and the empty grid takes no new rows.
         If mSystemConfiguration.SystemUser(cSecurityFeature.Feature.IEPArea, cSystemUser.Rights.Read) = False Then
+            DataGridView.ReadOnly = True
             Exit Sub
         End If
 
@@ -33,13 +34,17 @@ Public Class frmIEPAreaList
     Private Sub frmIEPAreaList_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         Try
-            ' Closing saves any pending changes again; errors are only shown and do not stop the
-            ' close.
+            ' Closing saves any pending changes again; after an error the user chooses between
+            ' closing without them and staying to correct them.
             DropBlankNewRows(BitwiseSMSDataSet.IEPArea)
             Me.IEPAreaTableAdapter.Update(Me.BitwiseSMSDataSet)
             Me.IEPAreaTableAdapter.Connection.Close()
         Catch ex As Exception
-            MsgBox(ex.Message)
+            If Not BitwiseSMSDataSet.HasChanges Then
+                MsgBox(ex.Message)
+            ElseIf MsgBox(ex.Message & vbCrLf & "Close without saving?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
+                e.Cancel = True
+            End If
         End Try
 
     End Sub
@@ -49,7 +54,13 @@ Public Class frmIEPAreaList
         ' Commits the row still being edited to the table so Update writes it too.
         Me.IEPAreaBindingSource.EndEdit()
         DropBlankNewRows(BitwiseSMSDataSet.IEPArea)
-        Me.IEPAreaTableAdapter.Update(Me.BitwiseSMSDataSet.IEPArea)
+        Try
+            Me.IEPAreaTableAdapter.Update(Me.BitwiseSMSDataSet.IEPArea)
+        Catch ex As Exception
+            ' A rejected save keeps the form open with the edits, so they can be corrected.
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
 
         Me.Cursor = Cursors.WaitCursor
         ' Keeps messages pumping for about one second before other screens are told of the change.

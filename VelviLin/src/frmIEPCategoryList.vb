@@ -12,6 +12,10 @@ Public Class frmIEPCategoryList
         If Not mSystemConfiguration.SystemUser(cSecurityFeature.Feature.IEPCategory, cSystemUser.Rights.Read) Then
             Exit Sub
         End If
+        If Not mSystemConfiguration.SystemUser(cSecurityFeature.Feature.IEPCategory, cSystemUser.Rights.Delete) Then
+            DeleteCategoryToolStripMenuItem.Enabled = False
+            DeleteContextToolStripMenuItem.Enabled = False
+        End If
         SetupForm()
     End Sub
 

@@ -126,6 +126,31 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
+    ''' Renaming an area that another user has just deleted is rejected by the save: OK shows it
+    ''' and keeps the window and its edits, and closing then asks whether to close without saving.
+    ''' </summary>
+    <Test>
+    Public Sub ARejectedAreaSaveKeepsTheListOpenWithItsEdits()
+        Dim config As cSystemConfiguration = TestSupport.LicensedDataFile()
+        Dim areas As New frmAreaList(config)
+        areas.Show()
+        config.DatabaseConnection.Execute("DELETE FROM SafetyArea WHERE SafetyAreaID=2")
+        TypeInto(areas.DataGridView, 1, "FBO East")
+        Using answerer As New ModalAnswerer("OK", "No")
+            areas.OKButton.PerformClick()
+            Assert.IsTrue(areas.Visible)
+            areas.Close()
+            Assert.IsTrue(areas.Visible)
+            Assert.AreEqual(2, answerer.Shown.Count, String.Join(vbLf, answerer.Shown))
+        End Using
+        Using New ModalAnswerer("Yes")
+            areas.Close()
+        End Using
+        Assert.IsFalse(areas.Visible)
+        Assert.AreEqual(3, TestSupport.Scalar(config, "SELECT Count(*) FROM SafetyArea"))
+    End Sub
+
+    ''' <summary>
     ''' Both exports go through CreateObject("Excel.Application"), which writes each list as
     ''' its sheet to the Documents folder, and end with the program's message.
     ''' </summary>

@@ -250,4 +250,35 @@ Public Class SecurityTests
             main.Close()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A user without read rights gets the area and category lists empty and read-only, and a
+    ''' reader gets the IEP categories without Delete.
+    ''' </summary>
+    <Test>
+    Public Sub ListsOnlyChangeWhatTheUsersRightsAllow()
+        Dim config As cSystemConfiguration = NewFile("1")
+        Dim nobody As New cSystemUser(config.DatabaseConnection)
+        nobody.Name = "NOBODY"
+        nobody.SaveToDatabase()
+        config.SystemUser.ReadFromDatabase(nobody.UserID)
+        Dim areas As New frmAreaList(config)
+        Dim categories As New frmCategoryList(config)
+        Dim iepAreas As New frmIEPAreaList(config)
+        Using New ModalAnswerer("OK")
+            For Each list As Form In {areas, categories, iepAreas}
+                list.Show()
+                Assert.IsTrue(list.Controls.OfType(Of DataGridView)().Single().ReadOnly, list.Text)
+                list.Close()
+            Next
+        End Using
+
+        config.SystemUser.ReadFromDatabase(NewUser(config, "READER", 4))
+        Dim iepCategories As New frmIEPCategoryList(config)
+        iepCategories.Show()
+        Assert.Greater(iepCategories.ListView1.Items.Count, 0)
+        Assert.IsFalse(iepCategories.DeleteCategoryToolStripMenuItem.Enabled)
+        Assert.IsFalse(iepCategories.DeleteContextToolStripMenuItem.Enabled)
+        iepCategories.Close()
+    End Sub
 End Class
