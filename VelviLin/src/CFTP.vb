@@ -247,8 +247,8 @@ Err_Exit:
 
     Public Function UploadBinary(ByVal LocalFileName As String, ByVal FTPfileName As String) As Boolean
         ' REM
-        ' REM Function to download a file from the specified host using FTP Protocol
-        ' REM into the specified directory on the local machine. The file is downloaded in binary
+        ' REM Function to upload a file from the specified directory on the local machine
+        ' REM to the specified host using FTP Protocol. The file is uploaded in binary
         ' REM mode, which essentially means no character translation will be performed.
         ' REM
         ' REM When using this function in your class, it is recommended that you include
@@ -269,36 +269,34 @@ Err_Exit:
             ' REM Web request creation
             ' REM =================================================================================
             ' REM This one caught me - FTP servers require a valid URI (http, ftp, file, gopher, or other forms).
-            ' REM To download a simple file, the URI must be in the format expected of a URL stream (ftp://server/filename)
+            ' REM To upload a simple file, the URI must be in the format expected of a URL stream (ftp://server/filename)
             ' REM otherwise you get the error message "Protocol type is http://, expected file://"
             ftpStringURI = "ftp://" + ftpServerIP + "/" + FTPfileName
             ' REM Create our request type
             reqFileDownloadRequest = System.Net.WebRequest.Create(New System.Uri(ftpStringURI))
-            ' REM Next get the response we are going to download
-            ' REM If you don't set the method, no download will occur
-            reqFileDownloadRequest.Method = Net.WebRequestMethods.Ftp.DownloadFile
+            ' REM If you don't set the method, no upload will occur
+            reqFileDownloadRequest.Method = Net.WebRequestMethods.Ftp.UploadFile
             ' REM create credentials for this session
             reqFileDownloadRequest.UseBinary = True
             reqFileDownloadRequest.Credentials = New System.Net.NetworkCredential(ftpUserID, ftpPassword)
-            ' REM Create our response
-            ftpResponseStream = reqFileDownloadRequest.GetResponse()
-            ' REM and then collect and hold what does get returned
-            ftpStream = ftpResponseStream.GetResponseStream()
-            ioWrite = New IO.FileStream(LocalFileName, IO.FileMode.Create)
+            ' REM Open the local file, then the stream to the server
+            ioWrite = New IO.FileStream(LocalFileName, IO.FileMode.Open, IO.FileAccess.Read)
+            ftpStream = reqFileDownloadRequest.GetRequestStream()
             ' REM get the data values for the size of file
-            Dim cl As Long = ftpResponseStream.ContentLength
+            Dim cl As Long = ioWrite.Length
             Dim bSize As Integer = 2048
             Dim Buffer(bSize) As Byte
-            Dim readCount As Long = ftpStream.Read(Buffer, 0, bSize)
-            ' REM  Start our Read routine, load the file from the FTP server
-            ' REM by loading it down in 2k chunks
+            Dim readCount As Long = ioWrite.Read(Buffer, 0, bSize)
+            ' REM  Start our Read routine, send the file to the FTP server
+            ' REM by sending it up in 2k chunks
             While readCount > 0
-                ioWrite.Write(Buffer, 0, readCount)
-                readCount = ftpStream.Read(Buffer, 0, bSize)
+                ftpStream.Write(Buffer, 0, readCount)
+                readCount = ioWrite.Read(Buffer, 0, bSize)
             End While
-            ' REM Close off everything
+            ' REM Close off everything, then collect the server's answer
             ftpStream.Close()
             ioWrite.Close()
+            ftpResponseStream = reqFileDownloadRequest.GetResponse()
             ftpResponseStream.Close()
             UploadBinary = True
         Catch ex As Exception

@@ -182,6 +182,13 @@ Public Class RiskReportsAndTransferTests
             Dim copy As String = Path.Combine(TestSupport.NewFolder(), "copy.mdb")
             Assert.IsTrue(New cFTP().DownloadBinaryFile(copy, Mid(config.Licensee, 1, 5) & config.DatabaseID & ".mdb"))
             Assert.AreEqual(New FileInfo(config.DataFileName).Length, New FileInfo(copy).Length)
+            Dim note As String = Path.Combine(TestSupport.NewFolder(), "note.txt")
+            File.WriteAllText(note, "sent up")
+            Using New ModalAnswerer("OK")
+                Assert.IsTrue(New cFTP().UploadBinary(note, "note.txt"))
+            End Using
+            Assert.IsTrue(New cFTP().DownloadBinaryFile(copy, "note.txt"))
+            Assert.AreEqual("sent up", File.ReadAllText(copy))
 
             config.DatabaseConnection.Execute("UPDATE SystemInformation SET [Value]='1' WHERE [Key]='SECURITY_MODE'")
             Dim answerer As ModalAnswerer = Nothing
