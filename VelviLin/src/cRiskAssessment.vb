@@ -82,7 +82,7 @@ Partial Public Class cRiskAssessment
                 'risk area has changed - set mRiskArea nothing
                 mRiskArea = Nothing
                 'load risk assessment detail colection from DB
-                mRiskAssessmentDetailCollection.ReadFromDatabase(Me)
+                Detail.ReadFromDatabase(Me)
             End If
         End If
         'Reset collection
@@ -198,9 +198,9 @@ Partial Public Class cRiskAssessment
     Public Function DeleteFromDatabase() As Boolean
 
         'Delete detail records
-        If mRiskAssessmentDetailCollection.DeleteFromDatabase Then
+        If Detail.DeleteFromDatabase Then
             'No errors - delete the parent record
-            MyBase.DeleteFromDatabase()
+            DeleteFromDatabase = MyBase.DeleteFromDatabase()
         End If
     End Function
 

@@ -332,9 +332,9 @@ Public Class cSystemConfiguration
     Get
       Dim i As New cSystemInformation(mDbConnection)
 
-      ' Same 60 second cache rule as RiskHazardChart. The database key has the risk area ID
-      ' appended, for example RISK_MATRIX_CHART3 for area 3.
-      If mRiskMatrixChart.RiskMatrixChart = eRiskMatrixType.NotSet Or DateDiff(DateInterval.Second, mRiskMatrixChart.TimeSet, Date.UtcNow) > 60 Then
+      ' Same 60 second cache rule as RiskHazardChart, for the area last read only. The database
+      ' key has the risk area ID appended, for example RISK_MATRIX_CHART3 for area 3.
+      If mRiskMatrixChart.RiskMatrixChart = eRiskMatrixType.NotSet Or mRiskMatrixChart.RiskAreaID <> riskArea.RiskAreaID Or DateDiff(DateInterval.Second, mRiskMatrixChart.TimeSet, Date.UtcNow) > 60 Then
         'We haven't done this yet, or it's time to check again
         If i.ReadFromDatabase("CONFIGURATION", "RISK_MATRIX_CHART" & riskArea.RiskAreaID) = dcSystemInformation.ReadStatus.RecordFound Then
           RiskMatrixChart = CInt(i.Value)
@@ -348,6 +348,7 @@ Public Class cSystemConfiguration
 
         End If
         mRiskMatrixChart.TimeSet = Date.UtcNow
+        mRiskMatrixChart.RiskAreaID = riskArea.RiskAreaID
       Else
         Return mRiskMatrixChart.RiskMatrixChart
       End If
@@ -366,6 +367,7 @@ Public Class cSystemConfiguration
         If i.SaveToDatabase <> dcSystemInformation.SaveStatus.SaveFailed Then
           mRiskMatrixChart.RiskMatrixChart = Value
           mRiskMatrixChart.TimeSet = Date.UtcNow
+          mRiskMatrixChart.RiskAreaID = riskArea.RiskAreaID
         End If
       End If
 
@@ -772,6 +774,7 @@ Public Class cSystemConfiguration
   Public Structure RiskCache
     Dim RiskMatrixChart As eRiskMatrixType
     Dim TimeSet As DateTime
+    Dim RiskAreaID As Long
   End Structure
 
 

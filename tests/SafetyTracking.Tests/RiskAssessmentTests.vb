@@ -89,6 +89,47 @@ Public Class RiskAssessmentTests
     End Sub
 
     ''' <summary>
+    ''' One assessment object reads a record of another area after the first record's area was
+    ''' used, and deletes it without its lines having been shown; the delete reports success.
+    ''' </summary>
+    <Test>
+    Public Sub AnAssessmentReadIntoAnotherAreaIsDeletedWithItsLines()
+        Dim config As cSystemConfiguration = TestSupport.LicensedDataFile()
+        Dim maintenance As New cRiskAssessment(config)
+        maintenance.ReadFromDatabase(-1, 2)
+        maintenance.Description = "Engine run"
+        maintenance.ScoreBracket = maintenance.Bracket1Value
+        maintenance.SaveToDatabase()
+        Dim assessment As New cRiskAssessment(config)
+        assessment.ReadFromDatabase(CLng(TestSupport.Scalar(config, "SELECT Min(RiskAssessmentID) FROM RiskAssessment")))
+        Assert.AreEqual(1, assessment.RiskArea.RiskAreaID)
+        Assert.AreEqual(dcRiskAssessment.ReadStatus.RecordFound, assessment.ReadFromDatabase(maintenance.RiskAssessmentID))
+        Assert.AreEqual(2, assessment.RiskArea.RiskAreaID)
+        Assert.IsTrue(assessment.DeleteFromDatabase())
+        Assert.AreEqual(0, TestSupport.Scalar(config, "SELECT Count(*) FROM RiskAssessmentDetail WHERE RiskAssessmentID=" & maintenance.RiskAssessmentID))
+        Assert.AreEqual(0, TestSupport.Scalar(config, "SELECT Count(*) FROM RiskAssessment WHERE RiskAssessmentID=" & maintenance.RiskAssessmentID))
+    End Sub
+
+    ''' <summary>
+    ''' The risk matrix chart chosen for one area is not given to another area read within the
+    ''' minute the setting is kept.
+    ''' </summary>
+    <Test>
+    Public Sub EachAreaKeepsItsOwnRiskMatrixChart()
+        Dim config As cSystemConfiguration = TestSupport.LicensedDataFile()
+        Dim flight As New cRiskArea(config.DatabaseConnection)
+        flight.ReadFromDatabase(1)
+        Dim maintenance As New cRiskArea(config.DatabaseConnection)
+        maintenance.ReadFromDatabase(2)
+        Dim unused As eRiskMatrixType = config(flight)
+        unused = config(maintenance)
+        config(flight) = eRiskMatrixType.Scale_1_to_10
+        config(maintenance) = eRiskMatrixType.Scale_1_to_5
+        Assert.AreEqual(eRiskMatrixType.Scale_1_to_10, config(flight))
+        Assert.AreEqual(eRiskMatrixType.Scale_1_to_5, config(maintenance))
+    End Sub
+
+    ''' <summary>
     ''' A new assessment scores the ticked criteria less the removed hazards in its bracket's
     ''' colour, saves with its lines and remarks, asks before overwriting a change saved elsewhere,
     ''' prints with the report footer, and is deleted from the list.
