@@ -227,9 +227,13 @@ Public Class dcIEPCategory
     Public Property Detail() As String
         Get
             ' The first read of a field still at its initial source, on a saved record, reloads
-            ' all fields and clears HasChanged.
+            ' all fields. Fields that were already set are kept and still count as changes.
             If mDetail.Source = cDBStatusBase.eSource.Initial And mIEPCategoryID.Value > 0 Then
+                Dim pendingName As String = mName.Value, pendingInactive As Boolean = mInactive.Value
+                Dim keepName As Boolean = mName.Source <> cDBStatusBase.eSource.Initial, keepInactive As Boolean = mInactive.Source <> cDBStatusBase.eSource.Initial
                 ReadFromDatabase(mIEPCategoryID.Value)
+                If keepName Then Me.Name = pendingName
+                If keepInactive Then Me.Inactive = pendingInactive
             End If
             Detail = mDetail.Value
         End Get
@@ -253,7 +257,11 @@ Public Class dcIEPCategory
     Public Property Inactive() As Boolean
         Get
             If mInactive.Source = cDBStatusBase.eSource.Initial And mIEPCategoryID.Value > 0 Then
+                Dim pendingName As String = mName.Value, pendingDetail As String = mDetail.Value
+                Dim keepName As Boolean = mName.Source <> cDBStatusBase.eSource.Initial, keepDetail As Boolean = mDetail.Source <> cDBStatusBase.eSource.Initial
                 ReadFromDatabase(mIEPCategoryID.Value)
+                If keepName Then Me.Name = pendingName
+                If keepDetail Then Me.Detail = pendingDetail
             End If
             Inactive = mInactive.Value
         End Get
@@ -277,7 +285,11 @@ Public Class dcIEPCategory
     Public Property Name() As String
         Get
             If mName.Source = cDBStatusBase.eSource.Initial And mIEPCategoryID.Value > 0 Then
+                Dim pendingDetail As String = mDetail.Value, pendingInactive As Boolean = mInactive.Value
+                Dim keepDetail As Boolean = mDetail.Source <> cDBStatusBase.eSource.Initial, keepInactive As Boolean = mInactive.Source <> cDBStatusBase.eSource.Initial
                 ReadFromDatabase(mIEPCategoryID.Value)
+                If keepDetail Then Me.Detail = pendingDetail
+                If keepInactive Then Me.Inactive = pendingInactive
             End If
             Name = mName.Value
         End Get

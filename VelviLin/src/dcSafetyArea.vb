@@ -240,8 +240,13 @@ Public Class dcSafetyArea
     Public Property Inactive() As Boolean
         Get
             ' A stored record (ID > 0) whose field is still in its initial state is loaded on
-            ' first access. ReadFromDatabase reloads all three fields and clears HasChanged.
-            If mInactive.Source = cDBStatusBase.eSource.Initial And mSafetyAreaID.Value > 0 Then Me.ReadFromDatabase(mSafetyAreaID.Value)
+            ' first access. A Name that was already set is kept and still counts as a change.
+            If mInactive.Source = cDBStatusBase.eSource.Initial And mSafetyAreaID.Value > 0 Then
+                Dim pendingName As String = mName.Value
+                Dim keepName As Boolean = mName.Source <> cDBStatusBase.eSource.Initial
+                Me.ReadFromDatabase(mSafetyAreaID.Value)
+                If keepName Then Me.Name = pendingName
+            End If
             Return mInactive.Value
         End Get
         Set(ByVal Value As Boolean)
@@ -263,7 +268,12 @@ Public Class dcSafetyArea
 
     Public Property Name() As String
         Get
-            If mName.Source = cDBStatusBase.eSource.Initial And mSafetyAreaID.Value > 0 Then Me.ReadFromDatabase(mSafetyAreaID.Value)
+            If mName.Source = cDBStatusBase.eSource.Initial And mSafetyAreaID.Value > 0 Then
+                Dim pendingInactive As Boolean = mInactive.Value
+                Dim keepInactive As Boolean = mInactive.Source <> cDBStatusBase.eSource.Initial
+                Me.ReadFromDatabase(mSafetyAreaID.Value)
+                If keepInactive Then Me.Inactive = pendingInactive
+            End If
             Return mName.Value
         End Get
         Set(ByVal Value As String)

@@ -226,10 +226,13 @@ Public Class dcSecurityGroup
     '------------------------------------------------------------------------------------------
     Public Property Name() As String
         Get
-            ' The first read of an unset field on a stored record loads the whole row, and that
-            ' load also clears HasChanged.
+            ' The first read of an unset field on a stored record loads the whole row. A
+            ' Description that was already set is kept and still counts as a change.
             If mName.Source = eSource.Initial And mSecurityGroupID.Value > 0 Then
+                Dim pendingDescription As String = mDescription.Value
+                Dim keepDescription As Boolean = mDescription.Source <> eSource.Initial
                 ReadFromDatabase(mSecurityGroupID.Value)
+                If keepDescription Then Me.Description = pendingDescription
             End If
             Return mName.Value
         End Get
@@ -252,9 +255,12 @@ Public Class dcSecurityGroup
     '------------------------------------------------------------------------------------------
     Public Property Description() As String
         Get
-            ' Same lazy load as Name.
+            ' Same lazy load as Name, keeping a Name that was already set.
             If mDescription.Source = eSource.Initial And mSecurityGroupID.Value > 0 Then
+                Dim pendingName As String = mName.Value
+                Dim keepName As Boolean = mName.Source <> eSource.Initial
                 ReadFromDatabase(mSecurityGroupID.Value)
+                If keepName Then Me.Name = pendingName
             End If
             Return mDescription.Value
         End Get

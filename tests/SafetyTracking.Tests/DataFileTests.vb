@@ -56,4 +56,33 @@ Public Class DataFileTests
         Assert.IsTrue(reread.DeleteFromDatabase())
         Assert.AreEqual(0, TestSupport.Scalar(config, "SELECT Count(*) FROM SafetyEvent WHERE SafetyEventID=" & id))
     End Sub
+
+    ''' <summary>
+    ''' A stored record given its ID loads its row when a field not yet set is first read; a field
+    ''' already set keeps its new value and still counts as a change.
+    ''' </summary>
+    <Test>
+    Public Sub ReadingAFieldNotYetLoadedKeepsTheFieldsAlreadySet()
+        Dim config As cSystemConfiguration = TestSupport.NewDataFile()
+        Dim area As New cSafetyArea(config.DatabaseConnection)
+        area.SafetyAreaID = 2
+        area.Name = "FBO East"
+        Assert.IsFalse(area.Inactive)
+        Assert.AreEqual("FBO East", area.Name)
+        Assert.IsTrue(area.HasChanged)
+
+        Dim group As New dcSecurityGroup(config.DatabaseConnection)
+        group.SecurityGroupID = 4
+        group.Description = "Readers"
+        Assert.AreEqual("Read Only Users", group.Name)
+        Assert.AreEqual("Readers", group.Description)
+        Assert.IsTrue(group.HasChanged)
+
+        Dim category As New cIEPCategory(config.DatabaseConnection)
+        category.IEPCategoryID = 1
+        category.Name = "Renamed"
+        Assert.IsNotEmpty(category.Detail)
+        Assert.AreEqual("Renamed", category.Name)
+        Assert.IsTrue(category.HasChanged)
+    End Sub
 End Class
