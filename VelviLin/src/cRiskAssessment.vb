@@ -81,8 +81,8 @@ Partial Public Class cRiskAssessment
             If mRiskArea.RiskAreaID <> MyBase.RiskAreaID Then
                 'risk area has changed - set mRiskArea nothing
                 mRiskArea = Nothing
-                'load risk assessment detail colection from DB
-                Detail.ReadFromDatabase(Me)
+                'load risk assessment detail colection from DB, when one is loaded
+                If Not VB.IsNothing(mRiskAssessmentDetailCollection) Then mRiskAssessmentDetailCollection.ReadFromDatabase(Me)
             End If
         End If
         'Reset collection
